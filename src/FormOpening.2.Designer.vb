@@ -1,0 +1,55 @@
+Partial Class FormOpening
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents MenuStripFormOpening As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicAuthor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicDreamScript As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicSound As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBoxBasicDreamScript As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelCategory As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxBasicDreamScriptAuthor As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelAuthor As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBasicDreamScriptText As System.Windows.Forms.TextBox
+    Friend WithEvents LabelText As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBasicDreamScriptName As System.Windows.Forms.TextBox
+    Friend WithEvents LabelName As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxPlay As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelPlaySecondsWait As System.Windows.Forms.Label
+    Friend WithEvents TextBoxWait As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents RadioContinious As System.Windows.Forms.RadioButton
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxRepeatTimes As System.Windows.Forms.TextBox
+    Friend WithEvents RadioPlayXTimes As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioPlayOnce As System.Windows.Forms.RadioButton
+    Friend WithEvents ButtonPlay As System.Windows.Forms.Button
+    Friend WithEvents ToolTipOpening As System.Windows.Forms.ToolTip
+    Friend WithEvents TimerWaitBetweenPlayingObject As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripNextPlayTime As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TextBoxBasicDreamScriptCategory As System.Windows.Forms.TextBox
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolStripMenuAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuActionPlay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuPause As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuWait As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuScheduleListItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuPlay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DreamScriptToolStripMenuPlayDreamScript As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScheduleListToolStripMenuPlayScheduleList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemScheduleList As ToolStripMenuItem
+    Friend WithEvents GroupBoxScheduleList As GroupBox
+    Friend WithEvents TimerStartDateTime As Timer
+    Friend WithEvents OptionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents Label1 As Label
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class FormOpening
+    Inherits System.Windows.Forms.Form
+
+End Class
