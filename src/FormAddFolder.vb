@@ -122,7 +122,12 @@ Public Class formAddFolder
             ' Only Yes adds the files and closes the form. No or Cancel leave the dialog open with
             ' the results still held.
             If MessageBox.Show("Search done. " & _ListOfResourceSoundFiles.Count & " files found. Do you wish to add these files to the Resource Sound list?", "Done", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = DialogResult.Yes Then
-                ManagerObject.ManagerListOfResourceSoundFiles.AddRange(_ListOfResourceSoundFiles)
+                'Copy each file into the resource folder, as Add File does, renaming it on a clash
+                For Each FoundFile As ResourceSound In _ListOfResourceSoundFiles
+                    Dim DestinationFileName As String = CommonActionsObject.CalculateAndReturnUniqueFileName(ManagerObject.ManagerFolderPathToSoundsResourceFolder & FoundFile.FileName)
+                    My.Computer.FileSystem.CopyFile(FoundFile.FullFileName, DestinationFileName)
+                    ManagerObject.ManagerAddResourceSoundToResourceSoundList(CommonActionsObject.GetFileNameFullFileNamePath(DestinationFileName), ManagerObject.ManagerListOfResourceSoundFiles)
+                Next
                 My.Forms.FormListOfResourceSounds.LoadAllResourceSoundsToListView(My.Forms.FormListOfResourceSounds.ListViewListOfResourceSounds)
                 Me.Close()
             End If

@@ -389,6 +389,9 @@ Public Class FormAuthor
                         Case "FormCATSchedule"
                             ManagerObject.ManagerLoadAuthorsToComboBox(FormCATSchedule.ComboBoxAuthor, Author.Name)
 
+                        Case "FormCountTechnique"
+                            ManagerObject.ManagerLoadAuthorsToComboBox(FormCountTechnique.ComboBoxAuthor, Author.Name)
+
                         Case "Sound"
                             ManagerObject.ManagerLoadAuthorsToComboBox(FormSound.ComboBoxAuthor, Author.Name)
 
@@ -438,6 +441,9 @@ Public Class FormAuthor
 
                         Case "FormCATSchedule"
                             ManagerObject.ManagerLoadAuthorsToComboBox(FormCATSchedule.ComboBoxAuthor, Author.Name)
+
+                        Case "FormCountTechnique"
+                            ManagerObject.ManagerLoadAuthorsToComboBox(FormCountTechnique.ComboBoxAuthor, Author.Name)
 
                         Case "Sound"
                             ManagerObject.ManagerLoadAuthorsToComboBox(FormSound.ComboBoxAuthor, Author.Name)

@@ -368,7 +368,7 @@ Public Class FormBasicDreamScript
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         Try
             'cancel any pending speech
-            SpeechSynthesizerObject.SpeakAsyncCancelAll()
+            BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
             Me.Close()
 
         Catch ex As Exception

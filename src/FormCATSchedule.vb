@@ -290,7 +290,7 @@ Public Class FormCATSchedule
         Try
             TextBoxName.Text = "CatScheduleName"
             DateTimePickerStartDate.Value = Now()
-            DateTimePickerNormalWakeUpTime.Value = CType("4/08/2013 9:30 a.m.", Date)
+            DateTimePickerNormalWakeUpTime.Value = New Date(2013, 8, 4, 9, 30, 0)
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxAuthor, "")
 
         Catch ex As Exception
@@ -584,7 +584,7 @@ Public Class FormCATSchedule
                 ' The schedule name is offered as the default file name.
                 SaveFileDialog.FileName = NewSchedule.Name
                 SaveFileDialog.InitialDirectory = ManagerObject.ManagerFolderPathToScheduleFolder
-                SaveFileDialog.Filter = ManagerObject.ManagerDreamScriptFilter
+                SaveFileDialog.Filter = ManagerObject.ManagerScheduleFilter
 
                 If SaveFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                     ' The running product version is written along with the schedule.

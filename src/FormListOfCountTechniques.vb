@@ -66,7 +66,7 @@ Public Class FormListOfCountTechniques
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                FormCountTechnique.LoadObjectDetailsToForm(_ListObject, True, "ListOfCountTechniques")
+                FormCountTechnique.LoadObjectDetailsToForm(_ListObject, True, "FormListOfCountTechniques")
             ElseIf _ListForPlaying Then
                 'Play the item
                 FormOpening.LoadCountTechniqueObjectDetailsToForm(_ListObject)

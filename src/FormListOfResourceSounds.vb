@@ -273,7 +273,7 @@ Public Class FormListOfResourceSounds
                         ManagerObject.RemoveResourceSoundViaFullName(TempResourceSoundFile.SubItems(1).Text, ManagerObject.ManagerListOfResourceSoundFiles)
                     End If
                 Next
-                ManagerObject.RefreshAllAuthorComboBoxItems()
+                ManagerObject.RefreshAllSoundResourceFileNamesToComboBoxes()
                 LoadAllResourceSoundsToListView(ListViewListOfResourceSounds)
             End If
         Catch ex As Exception

@@ -181,7 +181,7 @@ Partial Public Class FormOpening
         Try
             If ManagerObject.ManagerIsBetaVersion = True OrElse _
                RegistrationObject.IsApplicationRegistered = True OrElse _
-               ManagerObject.IsScheduleListObjectAValidSample(_ScheduleListObjectToPlay) = True OrElse _
+               CountTechniqueToPlay.IsASample = True OrElse _
                ManagerObject.ManagerPlayAllObjects = True Then
             Else
                 DisplaySimpleUnregisteredMessage(False)
@@ -568,12 +568,12 @@ Partial Public Class FormOpening
                 'Setup the Text To Speech Object so that there is no delay when playing a DreamScript during the first initial playing
                 If ScheduleItemPlayingTemp.Type = "DreamScript" Then
 
-                    If SetupSettingsForSpeechSynthesizerObject(_CurrentlyPlayingScheduleItem.SpeechSynthesizerObject, Nothing, 0, 0, True) = False Then
+                    ScheduleItemPlayingTemp.SpeechSynthesizerObject = New Speech.Synthesis.SpeechSynthesizer
+                    If SetupSettingsForSpeechSynthesizerObject(ScheduleItemPlayingTemp.SpeechSynthesizerObject, Nothing, 0, 0, True) = False Then
                         StopSchedule()
                         Exit Sub
                     End If
 
-                    ScheduleItemPlayingTemp.SpeechSynthesizerObject = New Speech.Synthesis.SpeechSynthesizer
                     AddHandler ScheduleItemPlayingTemp.SpeechSynthesizerObject.SpeakCompleted, AddressOf SpeachComplete
                 ElseIf ScheduleItemPlayingTemp.Type = "Sound" Then
                     ScheduleItemPlayingTemp.AxWindowsMediaPlayerObject = New AxWMPLib.AxWindowsMediaPlayer

@@ -449,11 +449,11 @@ Public Class FormSchedule
             End If
 
             For Each Item In listviewselected
-                If ManagerObject.IsObjectLocked(Me.ScheduleObjectScheduleItemList(Item.ToString), False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                If ManagerObject.IsObjectLocked(Me.ScheduleObjectScheduleItemList(ListViewListOfScheduleItems.Items(Item).Text), False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(Item.ToString), True, "FormSchedule", True, Item.ToString)
+                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(ListViewListOfScheduleItems.Items(Item).Text), True, "FormSchedule", True, ListViewListOfScheduleItems.Items(Item).Text)
             Next
 
         Catch ex As Exception
@@ -466,8 +466,14 @@ Public Class FormSchedule
             Dim lvic As ListView.SelectedIndexCollection = ListViewListOfScheduleItems.SelectedIndices
             Dim counter As Integer = 0
             If MessageBox.Show("Are you sure you wish to remove the " & lvic.Count & " selected items?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = vbYes Then
-                For x As Integer = lvic.Count - 1 To 0 Step -1
-                    ManagerObject.RemoveScheduleItemObjectFromScheduleItemObjectListViaIndex(lvic.Item(x), Me.ScheduleObjectScheduleItemList)
+                Dim ListIndices As New List(Of Integer)
+                For Each RowIndex As Integer In lvic
+                    'Column 0 holds the index in the list; the row differs after a column sort
+                    ListIndices.Add(CInt(ListViewListOfScheduleItems.Items(RowIndex).Text))
+                Next
+                ListIndices.Sort()
+                For x As Integer = ListIndices.Count - 1 To 0 Step -1
+                    ManagerObject.RemoveScheduleItemObjectFromScheduleItemObjectListViaIndex(ListIndices(x), Me.ScheduleObjectScheduleItemList)
                 Next
                 Me.LoadAllScheduleItemsToListView(Me.ListViewListOfScheduleItems, Me.ScheduleObjectScheduleItemList)
             End If
@@ -503,7 +509,7 @@ Public Class FormSchedule
             If Schedule Is Nothing = False Then
                 SaveFileDialog.FileName = Schedule.Name
                 SaveFileDialog.InitialDirectory = ManagerObject.ManagerFolderPathToScheduleFolder
-                SaveFileDialog.Filter = ManagerObject.ManagerDreamScriptFilter
+                SaveFileDialog.Filter = ManagerObject.ManagerScheduleFilter
                 If SaveFileDialog.ShowDialog = DialogResult.OK Then
                     ManagerObject.SaveScheduleToFile(SaveFileDialog.FileName, Schedule, Application.ProductVersion)
                 End If

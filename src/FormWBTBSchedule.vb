@@ -302,10 +302,10 @@ Public Class FormWBTBSchedule
                                         "Locked", _
                                         MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        recordItemInSchedule.IsLocked = True
+                        recordNewSchedule.IsLocked = True
                     End If
                 Else
-                    recordItemInSchedule.IsLocked = False
+                    recordNewSchedule.IsLocked = False
                 End If
 
                 ' These cases must match the designer's ComboBoxItemType entries "DreamScript" and
@@ -643,7 +643,7 @@ Public Class FormWBTBSchedule
                 ' rejects characters that are not allowed in file names.
                 SaveFileDialog.FileName = recordNewSchedule.Name
                 SaveFileDialog.InitialDirectory = ManagerObject.ManagerFolderPathToScheduleFolder
-                SaveFileDialog.Filter = ManagerObject.ManagerWaitFilter
+                SaveFileDialog.Filter = ManagerObject.ManagerScheduleFilter
                 If SaveFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Saving to a file does not add the schedule to the list and does not close
                     ' the form.

@@ -39,6 +39,7 @@ Partial Public Class Manager
             ManagerObject.ManagerLoadAuthorsToComboBox(FormScheduleItem.ComboBoxAuthor, FormScheduleItem.ComboBoxAuthor.Text)
             ManagerObject.ManagerLoadAuthorsToComboBox(FormWBTBSchedule.ComboBoxAuthor, FormWBTBSchedule.ComboBoxAuthor.Text)
             ManagerObject.ManagerLoadAuthorsToComboBox(FormCATSchedule.ComboBoxAuthor, FormCATSchedule.ComboBoxAuthor.Text)
+            ManagerObject.ManagerLoadAuthorsToComboBox(FormCountTechnique.ComboBoxAuthor, FormCountTechnique.ComboBoxAuthor.Text)
             ManagerObject.ManagerLoadAuthorsToComboBox(FormSound.ComboBoxAuthor, FormSound.ComboBoxAuthor.Text)
             ManagerObject.ManagerLoadAuthorsToComboBox(FormWait.ComboBoxAuthor, FormWait.ComboBoxAuthor.Text)
         Catch ex As Exception

@@ -44,6 +44,13 @@ Partial Public Class Manager
     End Sub
 
     Public Property ManagerFolderPathToScheduleListItemFolder As String
+        Get
+            Return _ManagerFolderPathToScheduleListItemFolder
+        End Get
+        Set(value As String)
+            _ManagerFolderPathToScheduleListItemFolder = value
+        End Set
+    End Property
 
     Public Property ManagerRefreshAllObjectsOnApplicationStartup As Boolean
 
@@ -58,22 +65,106 @@ Partial Public Class Manager
     End Sub
 
     Public Property ManagerListOfMediaFileInfoObjects As List(Of FileInfo)
+        Get
+            Return _ManagerListOfMediaFileInfoObjects
+        End Get
+        Set(value As List(Of FileInfo))
+            _ManagerListOfMediaFileInfoObjects = value
+        End Set
+    End Property
 
     Public Property ManagerPathToSampleAuthorList As String
+        Get
+            Return _ManagerPathToSampleAuthorList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleAuthorList = value
+        End Set
+    End Property
 
     Public Property ManagerPathToSampleDreamScriptList As String
+        Get
+            Return _ManagerPathToSampleDreamScriptList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleDreamScriptList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleSoundsList As String
+        Get
+            Return _ManagerPathToSampleSoundsList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleSoundsList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleWaitList As String
+        Get
+            Return _ManagerPathToSampleWaitList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleWaitList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleScheduleListList As String
+        Get
+            Return _ManagerPathToSampleScheduleListList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleScheduleListList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleScheduleListItemList As String
+        Get
+            Return _ManagerPathToSampleScheduleListItemList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleScheduleListItemList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleScheduleList As String
+        Get
+            Return _ManagerPathToSampleScheduleList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleScheduleList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleScheduleItemList As String
+        Get
+            Return _ManagerPathToSampleScheduleItemList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleScheduleItemList = value
+        End Set
+    End Property
     Public Property ManagerPathToSampleCountTechniqueList As String
+        Get
+            Return _ManagerPathToSampleCountTechniqueList
+        End Get
+        Set(value As String)
+            _ManagerPathToSampleCountTechniqueList = value
+        End Set
+    End Property
 
     'Folder path to packages folders
     Public Property ManagerFolderPathToPackagesFolder As String
+        Get
+            Return _ManagerFolderPathToPackagesFolder
+        End Get
+        Set(value As String)
+            _ManagerFolderPathToPackagesFolder = value
+        End Set
+    End Property
 
     Public Property ManagerMediaObjectFilter As String
+        Get
+            Return _ManagerMediaObjectFilter
+        End Get
+        Set(value As String)
+            _ManagerMediaObjectFilter = value
+        End Set
+    End Property
 
 #Region "Save complete lists to file"
 
@@ -569,6 +660,13 @@ Partial Public Class Manager
 
     'Collection of ResourceSound files used by program
     Public Property ManagerListOfResourceSoundFiles As List(Of ResourceSound)
+        Get
+            Return _ManagerListOfResourceSoundFiles
+        End Get
+        Set(value As List(Of ResourceSound))
+            _ManagerListOfResourceSoundFiles = value
+        End Set
+    End Property
 
     Public Function Clone() As Manager
 
@@ -596,6 +694,13 @@ Partial Public Class Manager
 
     Public Property ManagerSettingsAreSet As Boolean
     Public Property ManagerAllObjectsAreSampleObjects As Boolean
+        Get
+            Return _ManagerAllObjectsAreSampleObjects
+        End Get
+        Set(value As Boolean)
+            _ManagerAllObjectsAreSampleObjects = value
+        End Set
+    End Property
 
     'Folder path to folder structure for application data (and shortcuts within it)
     Public Property ManagerFolderStructureForApplicationData() As String
@@ -608,21 +713,82 @@ Partial Public Class Manager
     End Property
 
     Public Property ManagerSampleFilesCannotBeEdited As Boolean
+        Get
+            Return _ManagerSampleFilesCannotBeEdited
+        End Get
+        Set(value As Boolean)
+            _ManagerSampleFilesCannotBeEdited = value
+        End Set
+    End Property
     Public Property ManagerSaveAsMenuIsDisabledFromSampleObjects As Boolean
+        Get
+            Return _ManagerSaveAsMenuIsDisabledFromSampleObjects
+        End Get
+        Set(value As Boolean)
+            _ManagerSaveAsMenuIsDisabledFromSampleObjects = value
+        End Set
+    End Property
     Public Property ManagerSampleFilesCannotBeCopied As Boolean
+        Get
+            Return _ManagerSampleFilesCannotBeCopied
+        End Get
+        Set(value As Boolean)
+            _ManagerSampleFilesCannotBeCopied = value
+        End Set
+    End Property
 
     Public Property ManagerMaximumTextLengthForTestingTextToSpeech As Integer
+        Get
+            Return _ManagerMaximumTextLengthForTestingTextToSpeech
+        End Get
+        Set(value As Integer)
+            _ManagerMaximumTextLengthForTestingTextToSpeech = value
+        End Set
+    End Property
     Public Property ManagerPlayAllObjects As Boolean
+        Get
+            Return _ManagerPlayAllObjects
+        End Get
+        Set(value As Boolean)
+            _ManagerPlayAllObjects = value
+        End Set
+    End Property
 
     Public Property ManagerCheckSampleObjectMD5HashValue As Boolean
+        Get
+            Return _ManagerCheckSampleObjectMD5HashValue
+        End Get
+        Set(value As Boolean)
+            _ManagerCheckSampleObjectMD5HashValue = value
+        End Set
+    End Property
 
     Public ReadOnly Property ManagerIsBetaVersion As Boolean
+        Get
+            Return _ManagerIsBetaVersion
+        End Get
+    End Property
 
     Public ReadOnly Property DESKey As Byte()
+        Get
+            Return _DESKey
+        End Get
+    End Property
 
     Public ReadOnly Property DESInitializationVector As Byte()
+        Get
+            Return _DESInitializationVector
+        End Get
+    End Property
 
     Public Property ManagerAllObjectsDateCreatedFieldIsSetToNow As Boolean
+        Get
+            Return _ManagerAllObjectsDateCreatedFieldIsSetToNow
+        End Get
+        Set(value As Boolean)
+            _ManagerAllObjectsDateCreatedFieldIsSetToNow = value
+        End Set
+    End Property
 
     Public Sub ManagerUpdateAllLoopScheduleListScheduleListItemReferences(ByVal ScheduleListItemOldName As String, ByVal ScheduleListItemNewName As String, ByVal ScheduleListItemList As List(Of ScheduleListItem))
 

@@ -7,6 +7,7 @@ Partial Public Class Manager
     Inherits Common
 
 #Region "ManagerPathFields"
+    Private _ManagerFolderStructureForApplicationData As String = "\AlriVio\CanLucidDream"
     Private _ManagerFolderPathToDreamScriptFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _ManagerFolderStructureForApplicationData &
                                                               "\DreamScripts\"
     Private _ManagerFolderPathToAuthorFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _ManagerFolderStructureForApplicationData & "\Authors\"
