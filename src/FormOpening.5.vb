@@ -44,6 +44,8 @@ Partial Public Class FormOpening
     End Property
     Private Sub FormOpening_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
+            'A hidden, empty text box that fails its validation must not keep the program open
+            e.Cancel = False
             'Save any list of objecst
             ManagerObject.ManagerSaveAllObjectLists()
         Catch ex As Exception
