@@ -405,21 +405,21 @@ Partial Public Class Manager
             MessageBox.Show("Please create a package of an object before sharing an object", "Sharing", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Select Case ObjectType
                 Case "Author"
-                    Process.Start("http://forum.example/viewforum.php?f=9")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=9")
                 Case "DreamScript"
-                    Process.Start("http://forum.example/viewforum.php?f=10")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=10")
                 Case "Schedule"
-                    Process.Start("http://forum.example/viewforum.php?f=11")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=11")
                 Case "ScheduleItem"
-                    Process.Start("http://forum.example/viewforum.php?f=12")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=12")
                 Case "ScheduleList"
-                    Process.Start("http://forum.example/viewforum.php?f=13")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=13")
                 Case "ScheduleListItem"
-                    Process.Start("http://forum.example/viewforum.php?f=14")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=14")
                 Case "Sound"
-                    Process.Start("http://forum.example/viewforum.php?f=15")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=15")
                 Case "Wait"
-                    Process.Start("http://forum.example/viewforum.php?f=16")
+                    Process.Start("explorer.exe", "http://forum.example/viewforum.php?f=16")
             End Select
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)

@@ -325,7 +325,7 @@ Public Class ApplicationVersion
     Private Sub OpenDownloadPage(ByVal Address As String)
         Dim DownloadUri As Uri = Nothing
         If Address IsNot Nothing AndAlso Uri.TryCreate(Address.Trim(), UriKind.Absolute, DownloadUri) AndAlso (DownloadUri.Scheme = Uri.UriSchemeHttp OrElse DownloadUri.Scheme = Uri.UriSchemeHttps) Then
-            Process.Start(DownloadUri.AbsoluteUri)
+            Process.Start("explorer.exe", DownloadUri.AbsoluteUri)
         End If
     End Sub
 
