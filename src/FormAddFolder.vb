@@ -128,6 +128,7 @@ Public Class formAddFolder
                     My.Computer.FileSystem.CopyFile(FoundFile.FullFileName, DestinationFileName)
                     ManagerObject.ManagerAddResourceSoundToResourceSoundList(CommonActionsObject.GetFileNameFullFileNamePath(DestinationFileName), ManagerObject.ManagerListOfResourceSoundFiles)
                 Next
+                ManagerObject.RefreshAllSoundResourceFileNamesToComboBoxes()
                 My.Forms.FormListOfResourceSounds.LoadAllResourceSoundsToListView(My.Forms.FormListOfResourceSounds.ListViewListOfResourceSounds)
                 Me.Close()
             End If

@@ -286,6 +286,7 @@ Public Class FormListOfResourceSounds
             If MessageBox.Show("Are you sure you wish to clear the list? The items will be removed permanently", "Clear", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
                 ' Unlike item removal, clearing makes no per-item in-use check.
                 ManagerObject.ClearResourceSoundList(ManagerObject.ManagerListOfResourceSoundFiles)
+                ManagerObject.RefreshAllSoundResourceFileNamesToComboBoxes()
                 LoadAllResourceSoundsToListView(ListViewListOfResourceSounds)
             End If
         Catch ex As Exception
