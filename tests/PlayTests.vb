@@ -1,0 +1,188 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' The main window's play jobs, run through FormOpening's own Play button on objects made here:
+''' a DreamScript played X times, a schedule list of a wait and a DreamScript, a schedule and a
+''' count technique, each to its end.
+''' </summary>
+Public Class PlayTests
+
+    Private Shared WindowPrepared As Boolean
+
+    Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
+
+    ''' <summary>
+    ''' The main window as the program uses it (My.Forms.FormOpening, which the count technique
+    ''' worker calls back), shown with a voice set so that no message box is raised.
+    ''' </summary>
+    Private Shared Function MainWindow() As FormOpening
+        Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
+        Dim Settings As Object = ProgramAssembly.GetType("CanLucidDream.My.MySettings").GetProperty("Default", AnyMember).GetValue(Nothing)
+        Settings.Item("Voice") = "English (Great Britain)"
+        Settings.Item("Speed") = 10
+        Settings.Item("Volume") = 100
+        ' A synthesizer sends its completions to the thread it was made on; in the program that is
+        ' the window's thread, so the shared one is made again here before the window first loads.
+        If SynchronizationContext.Current Is Nothing OrElse Not TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
+            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        End If
+        If Not WindowPrepared Then
+            ModuleManager.SpeechSynthesizerObject = New System.Speech.Synthesis.SpeechSynthesizer
+            WindowPrepared = True
+        End If
+        ModuleManager.StartUp()
+        Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
+        Return CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
+    End Function
+
+    Private Shared Function Member(Window As FormOpening, Name As String) As Object
+        Dim PropertyFound As PropertyInfo = GetType(FormOpening).GetProperty(Name, AnyMember)
+        If PropertyFound IsNot Nothing Then Return PropertyFound.GetValue(Window)
+        Return GetType(FormOpening).GetField(Name, AnyMember).GetValue(Window)
+    End Function
+
+    ''' <summary>
+    ''' Lets the window's timers and speech events run until the condition holds or the deadline
+    ''' passes.
+    ''' </summary>
+    Private Shared Function RunUntil(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
+        Dim Deadline As Date = Now.AddSeconds(Seconds)
+        Do Until Condition() OrElse Now > Deadline
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return Condition()
+    End Function
+
+    Private Shared Function NewDreamScript(Name As String, Text As String) As DreamScript
+        Dim Script As New DreamScript
+        Script.Name = Name
+        Script.Text = Text
+        Script.Category = "Test"
+        Script.Author = New Author
+        Script.Author.Name = "Tester"
+        Return Script
+    End Function
+
+    <Fact>
+    Public Sub DreamScriptPlayedTwiceWithAWaitCountsBothPlaysAndGivesTheControlsBack()
+        Dim Window As FormOpening = MainWindow()
+        Window.LoadBasicDreamScriptObjectDetailsToForm(NewDreamScript("Play twice", "Hi."))
+        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
+        CType(Member(Window, "RadioPlayXTimes"), RadioButton).Checked = True
+        CType(Member(Window, "TextBoxRepeatTimes"), TextBox).Text = "2"
+        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+
+        ButtonPlay.PerformClick()
+        Assert.Equal("&Stop", ButtonPlay.Text)
+        Assert.False(CType(Member(Window, "TextBoxBasicDreamScriptText"), TextBox).Enabled)
+
+        Assert.True(RunUntil(Function() ButtonPlay.Text = "&Play", 20))
+        Assert.Equal(2, CInt(Member(Window, "_PlayObjectCounter")))
+        Assert.True(CType(Member(Window, "TextBoxBasicDreamScriptText"), TextBox).Enabled)
+        Assert.Equal("Finshed playing Play twice", CType(Member(Window, "ToolStripNextPlayTime"), ToolStripItem).Text)
+        Window.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleListOfAWaitAndADreamScriptPlaysInOrderAndEndsByItself()
+        Dim Window As FormOpening = MainWindow()
+        Dim List As New ScheduleList
+        List.Name = "Wait then speak"
+        List.Author = New Author
+        List.Author.Name = "Tester"
+        List.IsStartTimeDerivedFromPlayButton = True
+        Dim WaitItem As New ScheduleListItem
+        WaitItem.Name = "One second"
+        WaitItem.Type = "Wait"
+        WaitItem.PlayType = "Play Once"
+        WaitItem.WaitUntilScheduleListItemFinishesBeforePlayingNextScheduleListItem = True
+        WaitItem.Wait = New Wait
+        WaitItem.Wait.SecondsValue = 1
+        Dim SpeakItem As New ScheduleListItem
+        SpeakItem.Name = "Speak"
+        SpeakItem.Type = "DreamScript"
+        SpeakItem.PlayType = "Play Once"
+        SpeakItem.WaitUntilScheduleListItemFinishesBeforePlayingNextScheduleListItem = True
+        SpeakItem.DreamScript = NewDreamScript("Speak", "Hi.")
+        List.ItemList = New List(Of ScheduleListItem) From {WaitItem, SpeakItem}
+        Window.LoadScheduleListObjectDetailsToForm(List)
+        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
+        CType(Member(Window, "RadioPlayOnce"), RadioButton).Checked = True
+        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+
+        ButtonPlay.PerformClick()
+        Assert.Equal("&Stop", ButtonPlay.Text)
+        Dim Playing As IList = CType(Member(Window, "_CurrentlyPlayingScheduleList"), IList)
+        ' The wait plays first; the DreamScript only after it.
+        Assert.True(CType(Playing(0), ScheduleListPlayingItem).HasStartedToPlay)
+        Assert.False(CType(Playing(1), ScheduleListPlayingItem).HasStartedToPlay)
+
+        Assert.True(RunUntil(Function() ButtonPlay.Text = "&Play", 20))
+        Assert.True(CType(Playing(1), ScheduleListPlayingItem).HasStartedToPlay)
+        Assert.False(CBool(Member(Window, "_ScheduleListCurrentlyPlaying")))
+        Assert.Equal("Finshed playing Wait then speak", CType(Member(Window, "ToolStripNextPlayTime"), ToolStripItem).Text)
+        Window.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleOfADreamScriptStartsAtItsStartTimeAndEndsWhenTheItemHasStopped()
+        Dim Window As FormOpening = MainWindow()
+        Dim PlaySchedule As New Schedule
+        PlaySchedule.Name = "Soon"
+        PlaySchedule.Author = New Author
+        PlaySchedule.Author.Name = "Tester"
+        Dim Item As New ScheduleItem
+        Item.Name = "Speak soon"
+        Item.ItemType = "DreamScript"
+        Item.ItemPlayType = "Play Once"
+        Item.StartTime = Now.AddSeconds(2)
+        Item.ItemDreamScript = NewDreamScript("Speak soon", "Hi.")
+        PlaySchedule.ScheduleItemList = New List(Of ScheduleItem) From {Item}
+        Window.LoadScheduleObjectDetailsToForm(PlaySchedule)
+        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
+
+        ButtonPlay.PerformClick()
+        Assert.Equal("&Stop", ButtonPlay.Text)
+        Dim Playing As IList = CType(Member(Window, "_CurrentlyPlayingSchedule"), IList)
+        ' The item has its own synthesizer from the first play on, and waits for its start time.
+        Assert.NotNull(CType(Playing(0), SchedulePlayingItem).SpeechSynthesizerObject)
+        Assert.False(CType(Playing(0), SchedulePlayingItem).HasStartedToPlay)
+
+        Assert.True(RunUntil(Function() ButtonPlay.Text = "&Play", 20))
+        Assert.True(CType(Playing(0), SchedulePlayingItem).HasStartedToPlay)
+        Assert.True(CType(Playing(0), SchedulePlayingItem).HasStopped)
+        Assert.Equal("Finshed playing Soon", CType(Member(Window, "ToolStripNextPlayTime"), ToolStripItem).Text)
+        Window.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub CountTechniqueCountsFromStartToEndPlaysItsDreamScriptAtTheIntervalAndEndsByItself()
+        Dim Window As FormOpening = MainWindow()
+        Dim Technique As New CountTechnique
+        Technique.Name = "Count to three"
+        Technique.Author.Name = "Tester"
+        Technique.StartCount = 1
+        Technique.EndCount = 3
+        Technique.CountAscending = True
+        Technique.WaitBetweenCount.Name = "No wait"
+        Technique.WaitBetweenCount.SecondsValue = 0
+        Technique.DreamScriptCountInterval = 2
+        Technique.ListOfDreamScript.Add(NewDreamScript("Between", "Hi."))
+        Window.LoadCountTechniqueObjectDetailsToForm(Technique)
+        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
+
+        ButtonPlay.PerformClick()
+        Assert.Equal("&Stop", ButtonPlay.Text)
+
+        Assert.True(RunUntil(Function() ButtonPlay.Text = "&Play", 30))
+        Dim Worker As CountTechniqueBackGroundWorker = CType(Member(Window, "_CountTechniqueBackGroundWorkerObject"), CountTechniqueBackGroundWorker)
+        ' 1, 2 and 3 were spoken, the DreamScript after 2.
+        Assert.Equal(4L, Worker.CountTechniqueCounter)
+        Assert.Equal(1L, Worker.CountTechniqueDreamScriptIntervalCounter)
+        Assert.Equal("Finshed playing Count to three", CType(Member(Window, "ToolStripNextPlayTime"), ToolStripItem).Text)
+        Window.Hide()
+    End Sub
+
+End Class
