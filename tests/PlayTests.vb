@@ -127,6 +127,56 @@ Public Class PlayTests
     End Sub
 
     <Fact>
+    Public Sub ScheduleListLoopItemGoesBackAsOftenAsItSaysAndStopItemStopsItsItem()
+        Dim Window As FormOpening = MainWindow()
+        Dim List As New ScheduleList
+        List.Name = "Loop and stop"
+        List.Author = New Author
+        List.Author.Name = "Tester"
+        List.IsStartTimeDerivedFromPlayButton = True
+        Dim SpeakItem As New ScheduleListItem
+        SpeakItem.Name = "Speak"
+        SpeakItem.Type = "DreamScript"
+        SpeakItem.PlayType = "Play Once"
+        SpeakItem.WaitUntilScheduleListItemFinishesBeforePlayingNextScheduleListItem = True
+        SpeakItem.DreamScript = NewDreamScript("Speak", "Hi.")
+        Dim LoopItem As New ScheduleListItem
+        LoopItem.Name = "Again"
+        LoopItem.Type = "Loop"
+        LoopItem.PlayType = "Play X Times"
+        LoopItem.PlayXTimes = 1
+        LoopItem.LoopScheduleListItemName = "Speak"
+        Dim LongItem As New ScheduleListItem
+        LongItem.Name = "Long"
+        LongItem.Type = "DreamScript"
+        LongItem.PlayType = "Play Continously"
+        LongItem.WaitUntilScheduleListItemFinishesBeforePlayingNextScheduleListItem = False
+        LongItem.DreamScript = NewDreamScript("Long", "This text would take a long while to speak to its end, so only the stop item can end it early.")
+        Dim StopItem As New ScheduleListItem
+        StopItem.Name = "Stop long"
+        StopItem.Type = "Stop ScheduleList Item"
+        StopItem.StopScheduleListItemName = "Long"
+        List.ItemList = New List(Of ScheduleListItem) From {SpeakItem, LoopItem, LongItem, StopItem}
+        Window.LoadScheduleListObjectDetailsToForm(List)
+        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
+        CType(Member(Window, "RadioPlayOnce"), RadioButton).Checked = True
+        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+
+        ButtonPlay.PerformClick()
+        Dim Playing As IList = CType(Member(Window, "_CurrentlyPlayingScheduleList"), IList)
+        Dim TimesSpoken As Integer = 0
+        AddHandler CType(Playing(0), ScheduleListPlayingItem).SpeechSynthesizerObject.SpeakCompleted, Sub(sender, e) TimesSpoken += 1
+
+        Assert.True(RunUntil(Function() ButtonPlay.Text = "&Play", 20))
+        Assert.Equal(2, TimesSpoken)
+        Assert.Equal(1, CType(Playing(1), ScheduleListPlayingItem).PlayCount)
+        Assert.True(CType(Playing(2), ScheduleListPlayingItem).HasStartedToPlay)
+        Assert.False(CType(Playing(2), ScheduleListPlayingItem).Enabled)
+        Assert.Equal(System.Speech.Synthesis.SynthesizerState.Ready, CType(Playing(2), ScheduleListPlayingItem).SpeechSynthesizerObject.State)
+        Window.Hide()
+    End Sub
+
+    <Fact>
     Public Sub ScheduleOfADreamScriptStartsAtItsStartTimeAndEndsWhenTheItemHasStopped()
         Dim Window As FormOpening = MainWindow()
         Dim PlaySchedule As New Schedule
