@@ -474,7 +474,7 @@ NameAlreadyExistsContinue:
     Function CalculateListViewWidthFromColumnWidths(ByVal ListViewObject As ListView) As Integer
 
         Try
-            Dim cols As ListView.ColumnHeaderCollection = New ListView.ColumnHeaderCollection(ListViewObject)
+            Dim cols As ListView.ColumnHeaderCollection = ListViewObject.Columns
             ' 35 pixels are added to the sum of the column widths. Columns of 100 and 150 give
             ' 285.
             Dim width As Integer = 35
