@@ -230,6 +230,7 @@ Partial Public Class Manager
             "DreamScript",
             "Sound",
             "Wait",
+            "Loop",
             "Stop ScheduleList Item"
         }
 #End Region
