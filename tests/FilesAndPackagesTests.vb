@@ -4,9 +4,8 @@
 Public Class FilesAndPackagesTests
 
     Private Shared Function NewAuthor(ByVal Name As String) As Author
-        Dim AuthorObject As New Author
-        AuthorObject.Name = Name
-        Return AuthorObject
+        ' Filled as FormAuthor fills it: the list forms show every field.
+        Return New Author With {.Name = Name, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
     End Function
 
     <Fact>

@@ -33,7 +33,11 @@ Public Class PlayTests
         End If
         ModuleManager.StartUp()
         Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
-        Return CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
+        Dim Window As FormOpening = CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
+        ' Shown and loaded first, as at the program's start (Load opens the sample, where there is one).
+        Window.Show()
+        RunUntil(Function() Window.Visible, 5)
+        Return Window
     End Function
 
     Private Shared Function Member(Window As FormOpening, Name As String) As Object

@@ -51,6 +51,8 @@ Public Class SamplesAndSoundsTests
 
     <Fact>
     Public Sub TheSampleListsLoadAtStartAndHoldTheTwoNamedSamples()
+        ' A fresh application-data folder: no lists of the user's own yet.
+        If Directory.Exists(AppDataFolder) Then Directory.Delete(AppDataFolder, True)
         InstallSamples()
         ModuleManager.StartUp()
         Dim Manager As Manager = ModuleManager.ManagerObject

@@ -43,8 +43,7 @@ Public Class ScheduleEditorTests
     Private Shared Sub StartWithAnAuthor()
         ModuleManager.StartUp()
         If ModuleManager.ManagerObject.ManagerListOfAuthors.Find(Function(a) a.Name = TestAuthorName) Is Nothing Then
-            Dim NewAuthor As New Author
-            NewAuthor.Name = TestAuthorName
+            Dim NewAuthor As New Author With {.Name = TestAuthorName, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
             ModuleManager.ManagerObject.ManagerAddAuthorToAuthorList(NewAuthor, False, True)
         End If
         If ModuleManager.ManagerObject.ManagerListOfDreamScripts.Find(Function(d) d.Name = TestScriptName) Is Nothing Then

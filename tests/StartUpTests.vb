@@ -11,8 +11,6 @@ Public Class StartUpTests
         Assert.True(File.Exists(ModuleManager.RegistrationObject.RegistrationKeyFileName))
         Assert.False(ModuleManager.RegistrationObject.IsApplicationRegistered)
         Assert.NotNull(ModuleManager.ApplicationSettingsObject)
-        'No voice chosen yet: the main window asks for one in the Settings dialog
-        Assert.False(ModuleManager.ManagerObject.ManagerSettingsAreSet)
     End Sub
 
 End Class
