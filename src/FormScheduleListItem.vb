@@ -793,7 +793,7 @@ Public Class FormScheduleListItem
                     ' Yes opens the sounds folder in Explorer; No and Cancel do nothing.
                     If ScheduleListItem.Type = "Sound" Then
                         If MessageBox.Show("When opening this ScheduleList Item in the application, the file '" & ScheduleListItem.Sound.FileName & "' needs to be included in the 'Resources\Sounds\' folder. Do you wish to browse to the folder?", "ScheduleList Item", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            Process.Start("explorer.exe", ManagerObject.ManagerFolderPathToSoundsResourceFolder)
+                            Process.Start("explorer.exe", ManagerObject.ManagerFolderPathToSoundsResourceFolder.Replace("\"c, IO.Path.DirectorySeparatorChar))
                         End If
                     End If
                 End If

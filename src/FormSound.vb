@@ -296,7 +296,7 @@ Public Class FormSound
                     ' The exported file holds the sound's details. The audio file named in
                     ' FileName must also be placed in the resources folder for the sound to play.
                     If MessageBox.Show("When opening this Sound in the application, the file '" & Sound.FileName & "' needs to be included in the 'Resources\Sounds\' folder. Do you wish to browse to the folder?", "Sound", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        System.Diagnostics.Process.Start("explorer.exe", ManagerObject.ManagerFolderPathToSoundsResourceFolder)
+                        System.Diagnostics.Process.Start("explorer.exe", ManagerObject.ManagerFolderPathToSoundsResourceFolder.Replace("\"c, IO.Path.DirectorySeparatorChar))
                     End If
                 End If
             End If
