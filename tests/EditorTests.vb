@@ -5,6 +5,7 @@ Imports System.Reflection
 ''' Manager calls that their OK, Save As, New, Edit, Copy, Remove, Clear, Refresh and Export XML
 ''' buttons make. No path here reaches a message box.
 ''' </summary>
+<WindowThread>
 Public Class EditorTests
 
     ' Names unique to one test, so tests that share ModuleManager's lists do not meet.

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Saved files (the Manager's .lst lists), the registration key file and packages (.pgf), through the Manager's own functions.
 ''' </summary>
+<WindowThread>
 Public Class FilesAndPackagesTests
 
     Private Shared Function NewAuthor(ByVal Name As String) As Author

@@ -6,6 +6,7 @@ Imports System.Threading
 ''' a DreamScript played X times, a schedule list of a wait and a DreamScript, a schedule and a
 ''' count technique, each to its end.
 ''' </summary>
+<WindowThread>
 Public Class PlayTests
 
     Private Shared WindowPrepared As Boolean

@@ -2,6 +2,7 @@
 ''' The samples shipped in src/Samples (copied into the application-data folder the way the start
 ''' command does) and the Resource Sounds that Options > Manage Resource Sounds adds and removes.
 ''' </summary>
+<WindowThread>
 Public Class SamplesAndSoundsTests
 
     Private Shared ReadOnly AppDataFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/AlriVio/CanLucidDream/"

@@ -5,6 +5,7 @@ Imports System.Xml
 ''' Copy, Remove, Clear and Export XML, the WBTB and CAT builders and the name and reference rules.
 ''' No path here reaches a message box.
 ''' </summary>
+<WindowThread>
 Public Class ScheduleEditorTests
     Implements IDisposable
 

@@ -5,6 +5,7 @@ Imports System.Threading
 ''' Options > Settings' OK storing the chosen voice, speed and volume, and Options > Test Speech's
 ''' Play button, each through the form's own button. No path here reaches a message box.
 ''' </summary>
+<WindowThread>
 Public Class SpeechTests
 
     Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static

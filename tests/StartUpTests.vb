@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The start-up that FormOpening_Load runs: the Manager's folders, the registration key and the lists.
 ''' </summary>
+<WindowThread>
 Public Class StartUpTests
 
     <Fact>

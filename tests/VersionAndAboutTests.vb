@@ -8,6 +8,7 @@ Imports System.Reflection
 ''' update site, which the UpdateSite stand-in serves as the program's HTTP proxy. Only the paths with
 ''' DisplayMessage False, which show no message box.
 ''' </summary>
+<WindowThread>
 Public Class VersionAndAboutTests
 
     ' The program passes Application.ProductName and Application.ProductVersion, read from its assembly.
