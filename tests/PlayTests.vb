@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 
 ''' <summary>
 ''' The main window's play jobs, run through FormOpening's own Play button on objects made here:
@@ -9,8 +8,6 @@ Imports System.Threading
 <WindowThread>
 Public Class PlayTests
 
-    Private Shared WindowPrepared As Boolean
-
     Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
     ''' <summary>
@@ -19,19 +16,7 @@ Public Class PlayTests
     ''' </summary>
     Private Shared Function MainWindow() As FormOpening
         Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
-        Dim Settings As Object = ProgramAssembly.GetType("CanLucidDream.My.MySettings").GetProperty("Default", AnyMember).GetValue(Nothing)
-        Settings.Item("Voice") = "English (Great Britain)"
-        Settings.Item("Speed") = 10
-        Settings.Item("Volume") = 100
-        ' A synthesizer sends its completions to the thread it was made on; in the program that is
-        ' the window's thread, so the shared one is made again here before the window first loads.
-        If SynchronizationContext.Current Is Nothing OrElse Not TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
-        If Not WindowPrepared Then
-            ModuleManager.SpeechSynthesizerObject = New System.Speech.Synthesis.SpeechSynthesizer
-            WindowPrepared = True
-        End If
+        StoreTestVoice()
         ModuleManager.StartUp()
         Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
         Dim Window As FormOpening = CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
@@ -45,19 +30,6 @@ Public Class PlayTests
         Dim PropertyFound As PropertyInfo = GetType(FormOpening).GetProperty(Name, AnyMember)
         If PropertyFound IsNot Nothing Then Return PropertyFound.GetValue(Window)
         Return GetType(FormOpening).GetField(Name, AnyMember).GetValue(Window)
-    End Function
-
-    ''' <summary>
-    ''' Lets the window's timers and speech events run until the condition holds or the deadline
-    ''' passes.
-    ''' </summary>
-    Private Shared Function RunUntil(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
-        Dim Deadline As Date = Now.AddSeconds(Seconds)
-        Do Until Condition() OrElse Now > Deadline
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Return Condition()
     End Function
 
     Private Shared Function NewDreamScript(Name As String, Text As String) As DreamScript

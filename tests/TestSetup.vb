@@ -25,3 +25,38 @@ Public Class WindowThreadAttribute
         End If
     End Sub
 End Class
+
+''' <summary>
+''' What the tests that drive the program's windows share.
+''' </summary>
+Friend Module WindowTestSupport
+
+    ''' <summary>
+    ''' My.Settings (CanLucidDream.My.MySettings is Friend, so it is reached by reflection).
+    ''' </summary>
+    Friend Function ProgramSettings() As Object
+        Return GetType(FormOpening).Assembly.GetType("CanLucidDream.My.MySettings").GetProperty("Default", BindingFlags.Public Or BindingFlags.Static).GetValue(Nothing)
+    End Function
+
+    ''' <summary>
+    ''' A voice the forms accept, stored as the Settings dialog stores it, so that no message box is raised.
+    ''' </summary>
+    Friend Sub StoreTestVoice()
+        ProgramSettings.Item("Voice") = "English (Great Britain)"
+        ProgramSettings.Item("Speed") = 10
+        ProgramSettings.Item("Volume") = 100
+    End Sub
+
+    ''' <summary>
+    ''' Lets the windows' timers and speech events run until the condition holds or the deadline passes.
+    ''' </summary>
+    Friend Function RunUntil(Condition As Func(Of Boolean), Seconds As Integer) As Boolean
+        Dim Deadline As Date = Now.AddSeconds(Seconds)
+        Do Until Condition() OrElse Now > Deadline
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return Condition()
+    End Function
+
+End Module
