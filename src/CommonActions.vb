@@ -1190,7 +1190,8 @@ NameAlreadyExistsContinue:
 
         Try
             Dim stringArray() As String
-            stringArray = Split(FolderPath, "\")
+            ' Folders listed by the platform end in its own separator, as in "...\date\/time".
+            stringArray = FolderPath.Split("\"c, IO.Path.DirectorySeparatorChar)
             If Right(FolderPath, 1) = "\" Then
                 ' With a trailing backslash, Split leaves an empty last element, so the name sits
                 ' one place earlier. For example, "C:\a\b\" splits to {"C:","a","b",""} and gives

@@ -46,7 +46,7 @@ Partial Public Class FormOpening
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                         Exit Sub
                                     End If
-                                    FormWait.LoadWaitObjectDetailsToForm(OpeningWaitObject, True, "")
+                                    FormWait.LoadWaitObjectDetailsToForm(OpeningWaitObject.Clone(), True, "")
                                 Else
                                     If ManagerObject.IsObjectLocked(OpeningWaitObject, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -118,7 +118,7 @@ Partial Public Class FormOpening
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                         Exit Sub
                                     End If
-                                    FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(OpeningScheduleListItemObject, True, False, 0, "")
+                                    FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(OpeningScheduleListItemObject.Clone(), True, False, 0, "")
                                 Else
                                     If ManagerObject.IsObjectLocked(OpeningScheduleListItemObject, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -189,7 +189,7 @@ Partial Public Class FormOpening
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                         Exit Sub
                                     End If
-                                    FormScheduleList.LoadScheduleListObjectDetailsToForm(OpeningScheduleListObject, True, "")
+                                    FormScheduleList.LoadScheduleListObjectDetailsToForm(OpeningScheduleListObject.Clone(), True, "")
                                 Else
                                     If ManagerObject.IsObjectLocked(OpeningScheduleListObject, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
                                         MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -245,7 +245,7 @@ Partial Public Class FormOpening
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormSchedule.LoadDetailsToForm(Schedule1, True, "")
+                                FormSchedule.LoadDetailsToForm(Schedule1.Clone(), True, "")
                             Else
                                 If ManagerObject.IsObjectLocked(Schedule1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -324,7 +324,7 @@ Partial Public Class FormOpening
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormScheduleItem.LoadScheduleItemDetailsToForm(ScheduleItem1, True, "FormOpening", False, 0)
+                                FormScheduleItem.LoadScheduleItemDetailsToForm(ScheduleItem1.Clone(), True, "FormOpening", False, 0)
                             Else
 
                                 If ManagerObject.IsObjectLocked(ScheduleItem1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then

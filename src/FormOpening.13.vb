@@ -42,7 +42,7 @@ Partial Public Class FormOpening
                                     Return
                                 End If
 
-                                FormCountTechnique.LoadObjectDetailsToForm(LoadedCountTechniqueObject, True, "")
+                                FormCountTechnique.LoadObjectDetailsToForm(LoadedCountTechniqueObject.Clone(), True, "")
                             Else
                                 If ManagerObject.IsObjectLocked(LoadedCountTechniqueObject, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)

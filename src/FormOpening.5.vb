@@ -461,7 +461,7 @@ Partial Public Class FormOpening
                                 If ManagerObject.IsObjectLocked(DreamScriptToAdd, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Else
-                                    FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(DreamScriptToAdd, True, "")
+                                    FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(DreamScriptToAdd.Clone(), True, "")
                                 End If
                             Else
                                 If ManagerObject.IsObjectLocked(DreamScriptToAdd, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then

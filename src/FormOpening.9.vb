@@ -302,7 +302,7 @@ Partial Public Class FormOpening
                                     Exit Sub
                                 End If
                                 'Load into form the AuthorObject, as a Copy with a new GUID:
-                                FormAuthor.LoadAuthorObjectDetailsToForm(AuthorObjectTemp, True, "")
+                                FormAuthor.LoadAuthorObjectDetailsToForm(AuthorObjectTemp.Clone(), True, "")
                             Else
                                 'Check if the Object is Locked:
                                 If ModuleManager.ManagerObject.IsObjectLocked(AuthorObjectTemp, False, ModuleManager.ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
@@ -456,7 +456,7 @@ Partial Public Class FormOpening
                                     Exit Sub
                                 End If
                                 'Load into form the SoundObject, as a Copy with a new GUID:
-                                FormSound.LoadSoundObjectDetailsToForm(SoundObjectTemp, True, "")
+                                FormSound.LoadSoundObjectDetailsToForm(SoundObjectTemp.Clone(), True, "")
                             Else
                                 'Check if the Object is Locked:
                                 If ModuleManager.ManagerObject.IsObjectLocked(SoundObjectTemp, False, ModuleManager.ManagerObject.ManagerLockedObjectsCannotBeOpened) Then

@@ -148,7 +148,7 @@ Partial Public Class Manager
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Exit Sub
                             End If
-                            FormAuthor.LoadAuthorObjectDetailsToForm(Object_, True, "")
+                            FormAuthor.LoadAuthorObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     ' Count Techniques use this class's own _ManagerListOfCountTechniques list for
@@ -183,7 +183,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormCountTechnique.LoadObjectDetailsToForm(Object_, True, "")
+                            FormCountTechnique.LoadObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     Case "DreamScript"
@@ -211,7 +211,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(Object_, True, "")
+                            FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     Case "Schedule"
@@ -241,7 +241,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormSchedule.LoadDetailsToForm(Object_, True, "")
+                            FormSchedule.LoadDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     Case "ScheduleItem"
@@ -271,7 +271,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormScheduleItem.LoadScheduleItemDetailsToForm(Object_, True, "FormOpening", False, 0)
+                            FormScheduleItem.LoadScheduleItemDetailsToForm(Object_.Clone(), True, "FormOpening", False, 0)
                         End If
 
                     Case "ScheduleList"
@@ -299,7 +299,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormScheduleList.LoadScheduleListObjectDetailsToForm(Object_, True, "")
+                            FormScheduleList.LoadScheduleListObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     Case "ScheduleListItem"
@@ -327,7 +327,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(Object_, True, False, 0, "")
+                            FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(Object_.Clone(), True, False, 0, "")
                         End If
 
                     Case "Sound"
@@ -358,7 +358,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormSound.LoadSoundObjectDetailsToForm(Object_, True, "")
+                            FormSound.LoadSoundObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                     Case "Wait"
@@ -387,7 +387,7 @@ Partial Public Class Manager
                                 ' Leaves the whole import, as with Authors.
                                 Exit Sub
                             End If
-                            FormWait.LoadWaitObjectDetailsToForm(Object_, True, "")
+                            FormWait.LoadWaitObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
 
                 End Select

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Saved files (the Manager's .lst lists), the registration key file and packages (.pgf), through the Manager's own functions.
+''' Saved files (the Manager's .lst lists), the registration key file and packages (.pgf), through the Manager's own functions,
+''' and File > Open of an Author from its file, through the main window's menu and the editor's OK.
 ''' </summary>
 <WindowThread>
 Public Class FilesAndPackagesTests
@@ -100,6 +101,69 @@ Public Class FilesAndPackagesTests
         ModuleManager.CommonActionsObject.CreateZipArchive(ZipFile)
         ModuleManager.CommonActionsObject.AddFileToZipArchive(ZipFile, TextFile, "Other\Other.txt")
         Assert.False(Manager.VerifyPackage(ZipFile))
+    End Sub
+
+    <Fact>
+    Public Sub ATakenDatedFolderForAnOpenedPackageIsGivenTheNextFreeName()
+        ModuleManager.StartUp()
+        ' As OpenAndExtractPackage names its folder, under a folder of this test's own.
+        Dim Start As String = ModuleManager.ManagerObject.ManagerFolderPathToPackagesFolder & "Test " & Guid.NewGuid().ToString("N") & "\"
+        Dim Folder As String = ModuleManager.CommonActionsObject.CalculateFolderNameWithDateAndTime(Start)
+        Directory.CreateDirectory(Folder)
+        Assert.Equal(Folder.TrimEnd("\"c) & "(1)\", ModuleManager.CommonActionsObject.CalculateAndReturnUniqueFolderName(Folder))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the program's message boxes and file dialog in turn, as a user would while the program waits on
+    ''' them: a box with the button of the next answer, the file dialog with the next answer as its file name. A
+    ''' box past the answers is closed with its first button and its caption kept in Unexpected.
+    ''' </summary>
+    Private Shared Function AnswerDialogs(Answers As Queue(Of String), Unexpected As List(Of String)) As Timer
+        Dim Answerer As New Timer With {.Interval = 100}
+        AddHandler Answerer.Tick,
+            Sub()
+                For Each Dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button)().ToList()
+                    If Dialog.GetType().Name = "MessageBoxForm" Then
+                        If Answers.Count = 0 Then
+                            Unexpected.Add(Dialog.Text)
+                            Buttons.First().PerformClick()
+                        Else
+                            Dim Answer As String = Answers.Dequeue()
+                            Buttons.First(Function(b) b.Text = Answer).PerformClick()
+                        End If
+                    ElseIf Dialog.GetType().Name = "DialogForm" Then
+                        Dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Answers.Dequeue()
+                        Buttons.First(Function(b) b.Text = "Open").PerformClick()
+                    End If
+                Next
+            End Sub
+        Answerer.Start()
+        Return Answerer
+    End Function
+
+    <Fact>
+    Public Sub AuthorOpenedFromItsFileAndAddedToTheListIsRenamedInTheEditorInPlaceOfTheAddedEntry()
+        Dim Window As FormOpening = MainWindow()
+        Dim Manager As Manager = ModuleManager.ManagerObject
+        Dim Name As String = "Ann " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Manager.SaveAuthorToFile(Manager.ManagerFolderPathToAuthorFolder & Name & ".atf", NewAuthor(Name), Application.ProductVersion)
+        Dim Unexpected As New List(Of String)
+
+        ' File > Open > Author: not from the list, this file (the dialog opens in the Authors folder), added to the list.
+        Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"No", Name & ".atf", "Yes"}), Unexpected)
+            CType(Member(Window, "ToolStripMenuOpenAuthor"), ToolStripMenuItem).PerformClick()
+            Dim Editor As FormAuthor = Application.OpenForms.OfType(Of FormAuthor)().Single()
+            CType(Member(Editor, "TextBoxAuthorName"), TextBox).Text = Name & " Renamed"
+            CType(Member(Editor, "ButtonOK"), Button).PerformClick()
+        End Using
+
+        Assert.Empty(Unexpected)
+        Assert.Equal(1, Manager.ManagerListOfAuthors.Where(Function(a) a.Name = Name & " Renamed").Count)
+        Assert.Equal(-1, Manager.ManagerGetIndexOfAuthorInAuthorList(Name))
+        ' The list file is written on OK, not only at exit.
+        Dim Saved As List(Of Author) = Manager.LoadAuthorListFromFile(Manager.ManagerFolderPathToAuthorFolder & "AuthorsList.lst")
+        Assert.Equal(1, Saved.Where(Function(a) a.Name = Name & " Renamed").Count)
     End Sub
 
 End Class

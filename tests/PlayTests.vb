@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The main window's play jobs, run through FormOpening's own Play button on objects made here:
 ''' a DreamScript played X times, a schedule list of a wait and a DreamScript, a schedule and a
@@ -7,30 +5,6 @@ Imports System.Reflection
 ''' </summary>
 <WindowThread>
 Public Class PlayTests
-
-    Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
-
-    ''' <summary>
-    ''' The main window as the program uses it (My.Forms.FormOpening, which the count technique
-    ''' worker calls back), shown with a voice set so that no message box is raised.
-    ''' </summary>
-    Private Shared Function MainWindow() As FormOpening
-        Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
-        StoreTestVoice()
-        ModuleManager.StartUp()
-        Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
-        Dim Window As FormOpening = CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
-        ' Shown and loaded first, as at the program's start (Load opens the sample, where there is one).
-        Window.Show()
-        RunUntil(Function() Window.Visible, 5)
-        Return Window
-    End Function
-
-    Private Shared Function Member(Window As FormOpening, Name As String) As Object
-        Dim PropertyFound As PropertyInfo = GetType(FormOpening).GetProperty(Name, AnyMember)
-        If PropertyFound IsNot Nothing Then Return PropertyFound.GetValue(Window)
-        Return GetType(FormOpening).GetField(Name, AnyMember).GetValue(Window)
-    End Function
 
     Private Shared Function NewDreamScript(Name As String, Text As String) As DreamScript
         Dim Script As New DreamScript

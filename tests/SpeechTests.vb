@@ -1,13 +1,9 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Options > Settings' OK storing the chosen voice, speed and volume, and Options > Test Speech's
 ''' Play button, each through the form's own button. No path here reaches a message box.
 ''' </summary>
 <WindowThread>
 Public Class SpeechTests
-
-    Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
     ''' <summary>
     ''' The Manager started and a voice the forms accept in the settings.
@@ -17,10 +13,6 @@ Public Class SpeechTests
         StoreTestVoice()
     End Sub
 
-    Private Shared Function Control(Form As Form, Name As String) As Object
-        Return Form.GetType().GetProperty(Name, AnyMember).GetValue(Form)
-    End Function
-
     <Fact>
     Public Sub SettingsOkStoresTheVoiceChosenFromItsListWithSpeedAndVolumeAndMarksTheSettingsSet()
         Prepare()
@@ -28,14 +20,14 @@ Public Class SpeechTests
         Dim Form As New FormSettings
         Form.Show()
         Application.DoEvents()
-        Dim Voices As ComboBox = CType(Control(Form, "comboVoice"), ComboBox)
+        Dim Voices As ComboBox = CType(Member(Form, "comboVoice"), ComboBox)
         ' Load fills the list with the installed voices; one other than the stored one is chosen.
         Dim Chosen As String = Voices.Items.Cast(Of String)().First(Function(v) v <> "English (Great Britain)")
         Voices.SelectedItem = Chosen
-        CType(Control(Form, "Speed"), NumericUpDown).Value = 3
-        CType(Control(Form, "Volume"), NumericUpDown).Value = 70
+        CType(Member(Form, "Speed"), NumericUpDown).Value = 3
+        CType(Member(Form, "Volume"), NumericUpDown).Value = 70
 
-        CType(Control(Form, "buttonOK"), Button).PerformClick()
+        CType(Member(Form, "buttonOK"), Button).PerformClick()
 
         Assert.Equal(Chosen, CStr(ProgramSettings.Item("Voice")))
         Assert.Equal(3, CInt(ProgramSettings.Item("Speed")))
@@ -51,8 +43,8 @@ Public Class SpeechTests
         Dim Form As New FormTestSpeech
         Form.Show()
         Application.DoEvents()
-        Dim ButtonPlay As Button = CType(Control(Form, "ButtonPlay"), Button)
-        CType(Control(Form, "TextBoxTestText"), TextBox).Text = "Hello there."
+        Dim ButtonPlay As Button = CType(Member(Form, "ButtonPlay"), Button)
+        CType(Member(Form, "TextBoxTestText"), TextBox).Text = "Hello there."
 
         ButtonPlay.PerformClick()
         Assert.Equal("Stop Play", ButtonPlay.Text)

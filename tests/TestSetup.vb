@@ -31,6 +31,33 @@ End Class
 ''' </summary>
 Friend Module WindowTestSupport
 
+    Friend Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
+
+    ''' <summary>
+    ''' The main window as the program uses it (My.Forms.FormOpening, which the count technique
+    ''' worker calls back), shown with a voice set so that no message box is raised.
+    ''' </summary>
+    Friend Function MainWindow() As FormOpening
+        Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
+        StoreTestVoice()
+        ModuleManager.StartUp()
+        Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
+        Dim Window As FormOpening = CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
+        ' Shown and loaded first, as at the program's start (Load opens the sample, where there is one).
+        Window.Show()
+        RunUntil(Function() Window.Visible, 5)
+        Return Window
+    End Function
+
+    ''' <summary>
+    ''' A control or field of a window, by its name in the designer or the code.
+    ''' </summary>
+    Friend Function Member(Window As Form, Name As String) As Object
+        Dim PropertyFound As PropertyInfo = Window.GetType().GetProperty(Name, AnyMember)
+        If PropertyFound IsNot Nothing Then Return PropertyFound.GetValue(Window)
+        Return Window.GetType().GetField(Name, AnyMember).GetValue(Window)
+    End Function
+
     ''' <summary>
     ''' My.Settings (CanLucidDream.My.MySettings is Friend, so it is reached by reflection).
     ''' </summary>
