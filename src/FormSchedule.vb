@@ -449,11 +449,13 @@ Public Class FormSchedule
             End If
 
             For Each Item In listviewselected
-                If ManagerObject.IsObjectLocked(Me.ScheduleObjectScheduleItemList(ListViewListOfScheduleItems.Items(Item).Text), False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                'Column 0 holds the index in the list; the row differs after a column sort
+                Dim ListIndex As Integer = CInt(ListViewListOfScheduleItems.Items(Item).Text)
+                If ManagerObject.IsObjectLocked(Me.ScheduleObjectScheduleItemList(ListIndex), False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(ListViewListOfScheduleItems.Items(Item).Text), True, "FormSchedule", True, ListViewListOfScheduleItems.Items(Item).Text)
+                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(ListIndex), True, "FormSchedule", True, ListIndex)
             Next
 
         Catch ex As Exception

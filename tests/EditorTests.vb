@@ -13,11 +13,6 @@ Public Class EditorTests
         Return Guid.NewGuid().ToString("N").Substring(0, 6)
     End Function
 
-    ' An Author with every field that FormAuthor fills, as the list forms show them all.
-    Private Shared Function EditorAuthor(Name As String) As Author
-        Return New Author With {.Name = Name, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
-    End Function
-
     <Fact>
     Public Sub AuthorOkAddsAndSavesTheListSaveAsWritesTheFileAndTheListCopiesEditsAndRemoves()
         ModuleManager.StartUp()
@@ -25,7 +20,7 @@ Public Class EditorTests
         Dim Name As String = "Author" & Tag()
 
         ' FormAuthor OK on a new Author, as ButtonOK_Click does it
-        M.ManagerAddAuthorToAuthorList(EditorAuthor(Name), False, True)
+        M.ManagerAddAuthorToAuthorList(NewAuthor(Name), False, True)
         Dim Saved As List(Of Author) = M.LoadAuthorListFromFile(M.ManagerFolderPathToAuthorFolder & "AuthorsList.lst")
         Assert.Contains(Saved, Function(a) a.Name = Name)
 
@@ -67,7 +62,7 @@ Public Class EditorTests
         Dim M As Manager = ModuleManager.ManagerObject
         Dim AuthorName As String = "Author" & Tag()
         Dim Name As String = "Script" & Tag()
-        M.ManagerAddAuthorToAuthorList(EditorAuthor(AuthorName), False, True)
+        M.ManagerAddAuthorToAuthorList(NewAuthor(AuthorName), False, True)
 
         ' FormBasicDreamScript OK on a new DreamScript: the Author chosen in the combo goes with it
         Dim Script As New DreamScript With {.Name = Name, .Text = "Relax", .Category = "General", .Version = New Version("1.0.0.0")}

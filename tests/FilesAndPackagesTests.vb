@@ -5,11 +5,6 @@
 <WindowThread>
 Public Class FilesAndPackagesTests
 
-    Private Shared Function NewAuthor(ByVal Name As String) As Author
-        ' Filled as FormAuthor fills it: the list forms show every field.
-        Return New Author With {.Name = Name, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
-    End Function
-
     <Fact>
     Public Sub AddedAuthorIsInTheListFileReadAtTheNextStart()
         ModuleManager.StartUp()

@@ -16,6 +16,23 @@ Public Class PlayTests
         Return Script
     End Function
 
+    ''' <summary>
+    ''' A schedule list of the items, started by the Play button, loaded into the main window to be played once with a
+    ''' 1 s wait. Gives the Play button.
+    ''' </summary>
+    Private Shared Function LoadScheduleListToPlayOnce(Window As FormOpening, Name As String, Items As List(Of ScheduleListItem)) As Button
+        Dim List As New ScheduleList
+        List.Name = Name
+        List.Author = New Author
+        List.Author.Name = "Tester"
+        List.IsStartTimeDerivedFromPlayButton = True
+        List.ItemList = Items
+        Window.LoadScheduleListObjectDetailsToForm(List)
+        CType(Member(Window, "RadioPlayOnce"), RadioButton).Checked = True
+        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+        Return CType(Member(Window, "ButtonPlay"), Button)
+    End Function
+
     <Fact>
     Public Sub DreamScriptPlayedTwiceWithAWaitCountsBothPlaysAndGivesTheControlsBack()
         Dim Window As FormOpening = MainWindow()
@@ -39,11 +56,6 @@ Public Class PlayTests
     <Fact>
     Public Sub ScheduleListOfAWaitAndADreamScriptPlaysInOrderAndEndsByItself()
         Dim Window As FormOpening = MainWindow()
-        Dim List As New ScheduleList
-        List.Name = "Wait then speak"
-        List.Author = New Author
-        List.Author.Name = "Tester"
-        List.IsStartTimeDerivedFromPlayButton = True
         Dim WaitItem As New ScheduleListItem
         WaitItem.Name = "One second"
         WaitItem.Type = "Wait"
@@ -57,11 +69,7 @@ Public Class PlayTests
         SpeakItem.PlayType = "Play Once"
         SpeakItem.WaitUntilScheduleListItemFinishesBeforePlayingNextScheduleListItem = True
         SpeakItem.DreamScript = NewDreamScript("Speak", "Hi.")
-        List.ItemList = New List(Of ScheduleListItem) From {WaitItem, SpeakItem}
-        Window.LoadScheduleListObjectDetailsToForm(List)
-        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
-        CType(Member(Window, "RadioPlayOnce"), RadioButton).Checked = True
-        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+        Dim ButtonPlay As Button = LoadScheduleListToPlayOnce(Window, "Wait then speak", New List(Of ScheduleListItem) From {WaitItem, SpeakItem})
 
         ButtonPlay.PerformClick()
         Assert.Equal("&Stop", ButtonPlay.Text)
@@ -80,11 +88,6 @@ Public Class PlayTests
     <Fact>
     Public Sub ScheduleListLoopItemGoesBackAsOftenAsItSaysAndStopItemStopsItsItem()
         Dim Window As FormOpening = MainWindow()
-        Dim List As New ScheduleList
-        List.Name = "Loop and stop"
-        List.Author = New Author
-        List.Author.Name = "Tester"
-        List.IsStartTimeDerivedFromPlayButton = True
         Dim SpeakItem As New ScheduleListItem
         SpeakItem.Name = "Speak"
         SpeakItem.Type = "DreamScript"
@@ -107,11 +110,7 @@ Public Class PlayTests
         StopItem.Name = "Stop long"
         StopItem.Type = "Stop ScheduleList Item"
         StopItem.StopScheduleListItemName = "Long"
-        List.ItemList = New List(Of ScheduleListItem) From {SpeakItem, LoopItem, LongItem, StopItem}
-        Window.LoadScheduleListObjectDetailsToForm(List)
-        Dim ButtonPlay As Button = CType(Member(Window, "ButtonPlay"), Button)
-        CType(Member(Window, "RadioPlayOnce"), RadioButton).Checked = True
-        CType(Member(Window, "TextBoxWait"), TextBox).Text = "1"
+        Dim ButtonPlay As Button = LoadScheduleListToPlayOnce(Window, "Loop and stop", New List(Of ScheduleListItem) From {SpeakItem, LoopItem, LongItem, StopItem})
 
         ButtonPlay.PerformClick()
         Dim Playing As IList = CType(Member(Window, "_CurrentlyPlayingScheduleList"), IList)

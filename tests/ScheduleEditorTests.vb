@@ -44,8 +44,7 @@ Public Class ScheduleEditorTests
     Private Shared Sub StartWithAnAuthor()
         ModuleManager.StartUp()
         If ModuleManager.ManagerObject.ManagerListOfAuthors.Find(Function(a) a.Name = TestAuthorName) Is Nothing Then
-            Dim NewAuthor As New Author With {.Name = TestAuthorName, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
-            ModuleManager.ManagerObject.ManagerAddAuthorToAuthorList(NewAuthor, False, True)
+            ModuleManager.ManagerObject.ManagerAddAuthorToAuthorList(NewAuthor(TestAuthorName), False, True)
         End If
         If ModuleManager.ManagerObject.ManagerListOfDreamScripts.Find(Function(d) d.Name = TestScriptName) Is Nothing Then
             Dim Script As New DreamScript

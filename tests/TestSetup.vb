@@ -27,7 +27,7 @@ Public Class WindowThreadAttribute
 End Class
 
 ''' <summary>
-''' What the tests that drive the program's windows share.
+''' What the test classes share: the program's main window and its members, settings, and objects filled as the editors fill them.
 ''' </summary>
 Friend Module WindowTestSupport
 
@@ -56,6 +56,13 @@ Friend Module WindowTestSupport
         Dim PropertyFound As PropertyInfo = Window.GetType().GetProperty(Name, AnyMember)
         If PropertyFound IsNot Nothing Then Return PropertyFound.GetValue(Window)
         Return Window.GetType().GetField(Name, AnyMember).GetValue(Window)
+    End Function
+
+    ''' <summary>
+    ''' An Author with every field that FormAuthor fills, as the list forms show them all.
+    ''' </summary>
+    Friend Function NewAuthor(Name As String) As Author
+        Return New Author With {.Name = Name, .Version = New Version("1.0.0.0"), .Email = "", .WebsiteAddress = "", .Comments = ""}
     End Function
 
     ''' <summary>
