@@ -170,8 +170,11 @@ Public Class CommonActions
             ' An existing file is overwritten. ObjectType must match the object's type for the
             ' serializer.
             y = New StreamWriter(FileName)
-            ser.Serialize(y, ObjectToSerialize)
-            y.Close()
+            Try
+                ser.Serialize(y, ObjectToSerialize)
+            Finally
+                y.Close()
+            End Try
 
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
@@ -377,6 +380,7 @@ NameAlreadyExistsContinue:
             lvt = New ListViewItem
             ListView.Items.Clear()
             ListView.BeginUpdate()
+            Try
             For Each Currentt As T In ListToLoad
                 lvt = New ListViewItem
                 For i = 0 To PropertiesToAdd.Count - 1
@@ -402,7 +406,9 @@ NameAlreadyExistsContinue:
                 Next
                 ListView.Items.Add(lvt)
             Next
-            ListView.EndUpdate()
+            Finally
+                ListView.EndUpdate()
+            End Try
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
         End Try
@@ -803,7 +809,7 @@ NameAlreadyExistsContinue:
                 ' An empty EndString takes everything from the start position to the end.
                 intEndOf = Integer.MaxValue
             Else
-                intEndOf = WholeString.IndexOf(EndString, intStartOf + 1) + 1
+                intEndOf = WholeString.IndexOf(EndString, intStartOf - 1) + 1
             End If
             Return Mid(WholeString, intStartOf, intEndOf - intStartOf)
         Catch ex As Exception
@@ -816,7 +822,7 @@ NameAlreadyExistsContinue:
     Function ReturnAllSpeechSynthesisVoices() As List(Of String)
 
         Try
-            Dim speech As New SpeechSynthesizer
+            Using speech As New SpeechSynthesizer
             Dim readonlycollectionvoice As ReadOnlyCollection(Of InstalledVoice)
             readonlycollectionvoice = speech.GetInstalledVoices()
             Dim listVoiceNames As New List(Of String)
@@ -827,6 +833,7 @@ NameAlreadyExistsContinue:
                 End If
             Next
             Return listVoiceNames
+            End Using
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
             Return Nothing
@@ -1002,7 +1009,7 @@ NameAlreadyExistsContinue:
             ' With an extension, only the bare file name comes back, for example "C:\a\song.mp3"
             ' gives "song". Without one, the input is returned as given, path included.
             If f.Extension <> "" Then
-                Return f.Name.Replace(f.Extension, "")
+                Return Path.GetFileNameWithoutExtension(f.Name)
             Else
                 Return FileName
             End If

@@ -10,6 +10,7 @@ Imports System.Threading
 Namespace System.Speech.Synthesis
 
     Public Class SpeechSynthesizer
+        Implements IDisposable
 
         ''' <summary>One queued prompt, with the settings that were current when it was queued.</summary>
         Private NotInheritable Class QueuedPrompt
@@ -20,6 +21,7 @@ Namespace System.Speech.Synthesis
             Public Volume As Integer
             Public Context As SynchronizationContext
             Public Cancelled As Boolean
+            Public Prompt As New Prompt()
         End Class
 
         Private ReadOnly _lock As New Object()
@@ -106,16 +108,16 @@ Namespace System.Speech.Synthesis
         End Property
 
         ''' <summary>Queues plain text and returns at once.</summary>
-        Public Sub SpeakAsync(textToSpeak As String)
+        Public Function SpeakAsync(textToSpeak As String) As Prompt
             If textToSpeak Is Nothing Then Throw New ArgumentNullException(NameOf(textToSpeak))
-            Enqueue(textToSpeak, False)
-        End Sub
+            Return Enqueue(textToSpeak, False)
+        End Function
 
         ''' <summary>Queues SSML (spoken by espeak-ng -m) and returns at once.</summary>
-        Public Sub SpeakSsmlAsync(textToSpeak As String)
+        Public Function SpeakSsmlAsync(textToSpeak As String) As Prompt
             If textToSpeak Is Nothing Then Throw New ArgumentNullException(NameOf(textToSpeak))
-            Enqueue(textToSpeak, True)
-        End Sub
+            Return Enqueue(textToSpeak, True)
+        End Function
 
         ''' <summary>Cancels every pending prompt; each then completes once, as cancelled, in
         ''' order. With nothing pending nothing is raised.</summary>
@@ -127,6 +129,11 @@ Namespace System.Speech.Synthesis
                 If _current IsNot Nothing Then _current.Cancelled = True
                 Monitor.PulseAll(_lock)
             End SyncLock
+        End Sub
+
+        ''' <summary>Cancels every pending prompt, as SpeakAsyncCancelAll does.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+            SpeakAsyncCancelAll()
         End Sub
 
         ''' <summary>Holds the current prompt (and any queued after it).</summary>
@@ -151,7 +158,7 @@ Namespace System.Speech.Synthesis
             End SyncLock
         End Sub
 
-        Private Sub Enqueue(text As String, isSsml As Boolean)
+        Private Function Enqueue(text As String, isSsml As Boolean) As Prompt
             Dim prompt As New QueuedPrompt With {
                 .Text = text,
                 .IsSsml = isSsml,
@@ -170,7 +177,8 @@ Namespace System.Speech.Synthesis
                     worker.Start()
                 End If
             End SyncLock
-        End Sub
+            Return prompt.Prompt
+        End Function
 
         ''' <summary>The worker thread: speaks the queue empty, then ends.</summary>
         Private Sub Work()
@@ -219,7 +227,7 @@ Namespace System.Speech.Synthesis
                     _current = Nothing
                 End SyncLock
 
-                RaiseSpeakCompleted(prompt.Context, New SpeakCompletedEventArgs(If(cancelled, Nothing, failure), cancelled, Nothing))
+                RaiseSpeakCompleted(prompt.Context, New SpeakCompletedEventArgs(prompt.Prompt, If(cancelled, Nothing, failure), cancelled, Nothing))
             Loop
         End Sub
 
