@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Generic list helpers shared by item types. Every failure goes to ExceptionHandler instead of
-''' reaching the caller, so functions return Nothing when something goes wrong.
+''' reaching the caller, so functions return Nothing (or -1 for an index) when something goes wrong.
 ''' </summary>
 Public Class Controller
 
@@ -31,7 +31,7 @@ Public Class Controller
 
     Catch ex As Exception
       CommonActionsObject.ExceptionHandler(ex, True, True)
-      Return Nothing
+      Return -1
     End Try
   End Function
 
