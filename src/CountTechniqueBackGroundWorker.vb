@@ -532,6 +532,10 @@ Imports System.Speech.Synthesis
 
         Try
 
+            If e.Cancelled = True OrElse _CountTechniqueStopCountTechniqueNow = True Then
+                Exit Sub
+            End If
+
             CountTechniqueWait()
 
             'Increment our counter
