@@ -37,6 +37,7 @@ Public Class formAddFolder
             'Search and add files
             BackgroundWorkerAddMediaFileInfoObjectsToList.ReportProgress(0, PathToFolder)
             For Each File In Folder.GetFiles()
+                If BackgroundWorkerAddMediaFileInfoObjectsToList.CancellationPending Then Exit Sub
                 If ManagerObject.ManagerCheckIfFileIsAValidAudioFile(File.FullName) Then
                     NewResourceSoundFile = New ResourceSound
                     NewResourceSoundFile.FileName = File.Name
@@ -50,6 +51,7 @@ Public Class formAddFolder
             'If specified search sub folders recursively
             If Recursive Then
                 For Each SubFolder In Folder.GetDirectories()
+                    If BackgroundWorkerAddMediaFileInfoObjectsToList.CancellationPending Then Exit Sub
                     ' This reports the parent path. The subfolder's own path is reported when the
                     ' recursive call starts.
                     BackgroundWorkerAddMediaFileInfoObjectsToList.ReportProgress(0, PathToFolder)
@@ -72,8 +74,10 @@ Public Class formAddFolder
 
             ' ReportProgress throws unless this is True, so it must be set before the worker
             ' starts.
+            If BackgroundWorkerAddMediaFileInfoObjectsToList.IsBusy Then Exit Sub
             BackgroundWorkerAddMediaFileInfoObjectsToList.WorkerReportsProgress = True
-            BackgroundWorkerAddMediaFileInfoObjectsToList.RunWorkerAsync()
+            BackgroundWorkerAddMediaFileInfoObjectsToList.WorkerSupportsCancellation = True
+            BackgroundWorkerAddMediaFileInfoObjectsToList.RunWorkerAsync(Tuple.Create(TextBoxFolderPath.Text, checkIncludeSubFolders.Checked))
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
         End Try
@@ -82,6 +86,14 @@ Public Class formAddFolder
     Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         Try
             Me.Close()
+        Catch ex As Exception
+            CommonActionsObject.ExceptionHandler(ex, True, True)
+        End Try
+    End Sub
+
+    Private Sub formAddFolder_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Try
+            If BackgroundWorkerAddMediaFileInfoObjectsToList.IsBusy Then BackgroundWorkerAddMediaFileInfoObjectsToList.CancelAsync()
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
         End Try
@@ -102,7 +114,9 @@ Public Class formAddFolder
         Try
             ' Only this top-level call clears the list, so each search starts from an empty list
             ' and replaces earlier results.
-            SearchFoldersRecursivelyForAudioFiles(TextBoxFolderPath.Text, checkIncludeSubFolders.Checked, _ListOfResourceSoundFiles, True)
+            Dim SearchArguments As Tuple(Of String, Boolean) = DirectCast(e.Argument, Tuple(Of String, Boolean))
+            SearchFoldersRecursivelyForAudioFiles(SearchArguments.Item1, SearchArguments.Item2, _ListOfResourceSoundFiles, True)
+            e.Cancel = BackgroundWorkerAddMediaFileInfoObjectsToList.CancellationPending
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
         End Try
@@ -119,6 +133,7 @@ Public Class formAddFolder
 
     Private Sub BackgroundWorkerAddMediaFileInfoObjectsToList_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerAddMediaFileInfoObjectsToList.RunWorkerCompleted
         Try
+            If e.Cancelled OrElse Me.IsDisposed Then Exit Sub
             ' Only Yes adds the files and closes the form. No or Cancel leave the dialog open with
             ' the results still held.
             If MessageBox.Show("Search done. " & _ListOfResourceSoundFiles.Count & " files found. Do you wish to add these files to the Resource Sound list?", "Done", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = DialogResult.Yes Then
