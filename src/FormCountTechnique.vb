@@ -160,6 +160,9 @@ Public Class FormCountTechnique
             _IsASample = False
             _IsLocked = False
             _SourceForm = SourceForm
+            _CountTechnique = New CountTechnique
+            _ListOfDreamScripts = New List(Of DreamScript)
+            LoadAllDreamScriptsToListView(ListViewDreamScripts)
             PopulateDefaultValues()
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxAuthor, "")
             ' A new object gets no "<Current Wait>" entry, so a real wait must be picked.
@@ -181,8 +184,8 @@ Public Class FormCountTechnique
             ' ValidateChildren runs the Validating handlers and returns False if any of them sets
             ' e.Cancel. AndAlso skips the count checks until the controls pass.
             If ValidateChildren() = True AndAlso ValidateStartAndEndCountAndPlayInterval() = True Then
-                ' This fills the held instance in place. NewObject never replaces _CountTechnique,
-                ' so a new object starts from whatever instance the form already holds.
+                ' This fills the held instance in place. NewObject gives the form a fresh
+                ' instance, so a new object does not reuse one loaded for editing.
                 With _CountTechnique
                     .Name = TextBoxName.Text
                     .DateModified = Now.ToUniversalTime
@@ -272,6 +275,7 @@ Public Class FormCountTechnique
             TextBoxName.Text = CountTechnique.Name
             ' ComboBoxAuthor is a DropDownList, so the name must be in Items before setting Text
             ' can select it.
+            ComboBoxAuthor.Items.Clear()
             ComboBoxAuthor.Items.Add(CountTechnique.Author.Name)
             ComboBoxAuthor.Text = CountTechnique.Author.Name
             CheckBoxLocked.Checked = CountTechnique.IsLocked
