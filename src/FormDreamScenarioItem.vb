@@ -640,6 +640,9 @@ Public Class FormDreamScenarioItem
 
                 End If
 
+                'Speech Related
+                DreamScenarioItemSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
+
                 'Close without Cancel.
                 'Subroutine MUST close the form!
                 Me.Close()
@@ -720,7 +723,7 @@ Public Class FormDreamScenarioItem
     '-----------------------------------------------------------------------------------------------------------------------------------------------------
     '   PURPOSE:    Update the character count based upon the text
     '-----------------------------------------------------------------------------------------------------------------------------------------------------
-    Private Sub TextBoxBasicDreamScenarioItemText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDescription.TextChanged
+    Private Sub TextBoxBasicDreamScenarioItemText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxDescription.TextChanged, TextBoxValue.TextChanged
 
         Try
 
