@@ -412,6 +412,7 @@ Public Class FormListOfAuthors
 
                         For Each obj As Author In NewAuthorList
                             If ManagerObject.ManagerIsAuthorNameUnique(obj.Name, False, "", ManagerObject.ManagerListOfAuthors) = False Then
+                                If ManagerObject.ManagerGetAuthorFromListOfAuthors(obj.Name, False).IsASample = True Then Continue For
                                 Dim listOfAuthorNames As List(Of String) = ManagerObject.ManagerGetListOfAuthorNames()
                                 Dim NewName As String = CommonActionsObject.CalculateAndGenerateUniqueName(obj.Name, listOfAuthorNames, False)
                                 obj.Name = NewName
