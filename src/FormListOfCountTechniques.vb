@@ -251,7 +251,11 @@ Public Class FormListOfCountTechniques
     Private Sub ButtonClearItems_Click(sender As Object, e As EventArgs) Handles ButtonClearItems.Click
         Try
             If MessageBox.Show("Are you sure you wish to clear the list? The items will be removed permanently", "Clear", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                ManagerObject.ListOfCountTechniqueObjects.Clear()
+                If ManagerObject.ManagerSampleObjectsCannotBeDeleted Then
+                    ManagerObject.ListOfCountTechniqueObjects.RemoveAll(Function(x) Not x.IsASample)
+                Else
+                    ManagerObject.ListOfCountTechniqueObjects.Clear()
+                End If
                 LoadAllCountTechniquesToListView(ListViewListOfCountTechniques)
             End If
         Catch ex As Exception
@@ -332,8 +336,8 @@ Public Class FormListOfCountTechniques
             Next
             Dim ListOfNames As New List(Of String)
             _ListObject = New CountTechnique
-            For Each ListviewItem As ListViewItem In listviewItemList.Items
-                ListOfNames.Add(ListviewItem.Text)
+            For Each TechniqueObjectInList As CountTechnique In _ListOfCountTechniques
+                ListOfNames.Add(TechniqueObjectInList.Name)
             Next
             Dim selectedItem As String = ""
             For Each item As ListViewItem In listviewItemList.SelectedItems
