@@ -334,9 +334,9 @@ Public Class FormListOfDreamScripts
             Next
 
             Dim listOfItemNames As New List(Of String)
-            ' The unique copy name is worked out against the names shown in the list view.
-            For Each item As ListViewItem In listviewItemList.Items
-                listOfItemNames.Add(item.Text)
+            ' The unique copy name is worked out against the names in the full list.
+            For Each item As DreamScript In itemArray
+                listOfItemNames.Add(item.Name)
             Next
 
             Dim CopyName As String = ""
