@@ -286,10 +286,10 @@ Public Class FormListOfScheduleItems
                 CopyName = SelectedListViewItem.Text
             Next
 
-            ' Names are gathered from the ListView rows. While a search filter hides rows, only
-            ' the names of the shown rows are checked for uniqueness.
-            For Each Item As ListViewItem In ListViewItemList.Items
-                ScheduleItemNameList.Add(Item.Text)
+            ' Names are gathered from the manager list, so rows hidden by a search filter are
+            ' also checked for uniqueness.
+            For Each ItemName As String In ManagerObject.ManagerGetListOfScheduleItemNames()
+                ScheduleItemNameList.Add(ItemName)
             Next
 
             'Create unique name based on selected copy object
