@@ -200,8 +200,8 @@ Public Class FormListOfScheduleLists
                 Dim listViewAllItemNamersList As New List(Of String)
 
                 Dim listviewItemLoop As ListViewItem
-                For Each listviewItemLoop In listviewItemList.Items
-                    listViewAllItemNamersList.Add(listviewItemLoop.Text)
+                For Each storedItemName As String In ModuleManager.ManagerObject.ManagerGetListOfScheduleListNames()
+                    listViewAllItemNamersList.Add(storedItemName)
                 Next
 
                 Dim selectedItemName As String = ""
@@ -209,7 +209,7 @@ Public Class FormListOfScheduleLists
                 For Each selectedListViewItemInLoop In listviewItemList.SelectedItems
                     selectedItemName = selectedListViewItemInLoop.Text
                 Next
-                ' The new name is checked only against the rows currently in the ListView.
+                ' The new name is checked against the names of all stored lists.
                 Dim newItem As String = ModuleManager.CommonActionsObject.CalculateAndGenerateUniqueName(selectedItemName, listViewAllItemNamersList, False)
                 Dim scheduleListObject As New ScheduleList
                 scheduleListObject = ModuleManager.ManagerObject.ManagerGetScheduleListFromListOfScheduleLists(selectedItemName, True)
