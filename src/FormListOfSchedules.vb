@@ -272,11 +272,12 @@ Public Class FormListOfSchedules
             For Each SelectedItem In ListViewItemList.Items
                 NameList.Add(SelectedItem.Text)
             Next
+            NameList.AddRange(ManagerObject.ManagerGetListOfScheduleNames())
             For Each SelectedItem In ListViewItemList.SelectedItems
                 ItemName = SelectedItem.Text
             Next
 
-            ' The new name is made unique against the names currently shown in the list view.
+            ' The new name is made unique against the names of every schedule held by the manager.
             NewItemName = CommonActionsObject.CalculateAndGenerateUniqueName(ItemName, NameList, False)
 
             Dim SelectedSchedule As New Schedule
