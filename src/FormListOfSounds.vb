@@ -516,6 +516,7 @@ Public Class FormListOfSounds
                         importedobjectlist = CType(listdeserialized, List(Of Sound))
                         For Each singleobject As Sound In importedobjectlist
                             If Not ManagerObject.ManagerIsSoundNameUnique(singleobject.Name, False, "") Then
+                                If ManagerObject.ManagerGetSoundFromListOfSounds(singleobject.Name, False).IsASample = True Then Continue For
                                 Dim currentnamelist As List(Of String) = ManagerObject.ManagerGetListOfSoundNames()
                                 Dim createdname As String = CommonActionsObject.CalculateAndGenerateUniqueName(singleobject.Name, currentnamelist, False)
                                 singleobject.Name = createdname
