@@ -318,7 +318,8 @@ Partial Public Class FormOpening
                     If ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList < _CurrentlyPlayingScheduleList.Count Then
                         ' The custom TimeSpan format escapes the space and colons with
                         ' backslashes. For example, 3725 seconds shows as "00 01:02:05".
-                        ToolStripNextPlayTime.Text = "Playing ID " & ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList & " : " & _CurrentlyPlayingScheduleList(ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList).Name & ". Time until next ScheduleList Item: " & ts.ToString("dd\ hh\:mm\:ss")
+                        Dim StatusText As String = "Playing ID " & ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList & " : " & _CurrentlyPlayingScheduleList(ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList).Name & ". Time until next ScheduleList Item: " & ts.ToString("dd\ hh\:mm\:ss")
+                        Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub() ToolStripNextPlayTime.Text = StatusText))
                     End If
 
                 End If
