@@ -22,7 +22,12 @@ Partial Public Class FormOpening
                         If LoadedObject.GetType.Name = "CountTechnique" Then
                             Dim LoadedCountTechniqueObject As CountTechnique = LoadedObject
 
-                            If MessageBox.Show("Do you wish to add this Count Technique to the current list of Count Techniques?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Count Technique to the current list of Count Techniques?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Return
+                            End If
+
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 If ManagerObject.IsCountTechniqueObjectNameUniqueInCountTechniqueObjectList(LoadedCountTechniqueObject.Name, ManagerObject.ListOfCountTechniqueObjects, "") = False Then
                                     Dim ListOfCountTechniqueObjectNames As List(Of String) = ManagerObject.GetListOfCountTechniqueNames()
 
@@ -51,6 +56,8 @@ Partial Public Class FormOpening
 
                                 FormCountTechnique.LoadObjectDetailsToForm(LoadedCountTechniqueObject, False, "")
                             End If
+                        Else
+                            MessageBox.Show("The selected file is not a valid Count Technique file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Count Technique file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
