@@ -444,7 +444,11 @@ Partial Public Class FormOpening
                     If DreamScriptObject IsNot Nothing Then
                         If DreamScriptObject.GetType.Name = "DreamScript" Then
                             DreamScriptToAdd = CType(DreamScriptObject, DreamScript)
-                            If MessageBox.Show("Do you wish to add this DreamScript to the current list of DreamScripts?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            Result = MessageBox.Show("Do you wish to add this DreamScript to the current list of DreamScripts?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If Result = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If Result = Windows.Forms.DialogResult.Yes Then
                                 Dim NewDreamScriptUniqueName As String
                                 If ManagerObject.ManagerIsDreamScriptNameUnique(DreamScriptToAdd.Name, False, "", ManagerObject.ManagerListOfDreamScripts) = False Then
                                     'Name is not unique so generate a unique name and set object to this name
@@ -470,6 +474,8 @@ Partial Public Class FormOpening
                                     FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(DreamScriptToAdd, False, "")
                                 End If
                             End If
+                        Else
+                            MessageBox.Show("The selected file is not a valid DreamScript file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid DreamScript file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
