@@ -165,8 +165,7 @@ Public Class FormScheduleItem
                         .EndTime = .StartTime.AddSeconds(.ItemPlayXSeconds)
                     ElseIf RadioPlayFor24HourFormat.Checked = True Then
                         .ItemPlayType = "Play For X Time"
-                        ' The text has passed the TimeSpan "g" check and is converted implicitly
-                        ' to DateTime for storage.
+                        ' The text has passed the TimeSpan "g" check and is stored as typed.
                         .ItemPlay24HourFormat = TextBoxPlayFor24HourFormat.Text
                         .ItemPlayXSeconds = CommonActionsObject.ConvertTimeSpanToDouble(TextBoxPlayFor24HourFormat.Text)
                         ' ScheduleItem itself cannot calulate end time if IsEndTimeDerivedFromAfterScheduleItemHasFinishedPlaying is
@@ -417,13 +416,13 @@ Public Class FormScheduleItem
             ElseIf _ScheduleItemIsOpenedForEditingSchedule = True Then
                 ' Passing the name from before the edit lets an edited item keep its own name
                 ' without being reported as a duplicate.
-                If Not ManagerObject.ManagerIsScheduleItemNameUnique(TextBoxName.Text, FormSchedule.ScheduleObjectScheduleItemList, _IsBeingEdited, _NameBeforeBeingEdited) Then
+                If Not ManagerObject.ManagerIsScheduleItemNameUnique(TextBoxName.Text, FormSchedule.ScheduleObjectScheduleItemList, _IsBeingEdited, _NameBeforeBeingEdited) Or TextBoxName.Text = "" Then
                     e.Cancel = True
                     ToolTipScheduleItem.Hide(TextBoxName)
                     ToolTipScheduleItem.Show("Please enter a unique name for the Schedule Item", TextBoxName, 1000)
                 End If
             ElseIf _ScheduleItemIsANewScheduleItemCreatedForASchedule = True Then
-                If Not ManagerObject.ManagerIsScheduleItemNameUnique(TextBoxName.Text, FormSchedule.ScheduleObjectScheduleItemList, False, "") Then
+                If Not ManagerObject.ManagerIsScheduleItemNameUnique(TextBoxName.Text, FormSchedule.ScheduleObjectScheduleItemList, False, "") Or TextBoxName.Text = "" Then
                     e.Cancel = True
                     ToolTipScheduleItem.Hide(TextBoxName)
                     ToolTipScheduleItem.Show("Please enter a unique name for the Schedule Item", TextBoxName, 1000)
