@@ -180,8 +180,12 @@ Public Class FormScheduleList
                 If ManagerObject.ManagerAllObjectsAreSampleObjects Then ScheduleList.IsASample = True Else ScheduleList.IsASample = _IsScheduleListASample
 
                 If CheckBoxLocked.Checked = True Then
-                    If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                    Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    If lockAnswer = Windows.Forms.DialogResult.Yes Then
                         ScheduleList.IsLocked = True
+                    ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+                        Call Me.SetAllControlValidation(False)
+                        Return Nothing
                     End If
                 Else
                     ScheduleList.IsLocked = False
@@ -380,6 +384,8 @@ Public Class FormScheduleList
                                     AddScheduleListItemObjectToScheduleListList(ObjectScheduleListItem, "End Of ScheduleList")
                                 End If
                             End If
+                        Else
+                            MessageBox.Show("The selected file is not a valid ScheduleList Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid ScheduleList Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -425,23 +431,28 @@ Public Class FormScheduleList
     Private Sub ButtonRemoveItems_Click(sender As Object, e As EventArgs) Handles ButtonRemoveItems.Click
         Try
             Dim indices As ListView.SelectedIndexCollection = ListViewListOfScheduleListItems.SelectedIndices
-
+            Dim selectedNames As New List(Of String)
+            For Each selectedIndex As Integer In indices
+                selectedNames.Add(ScheduleListObjectScheduleListItemList(selectedIndex).Name)
+            Next
 
             Dim iLoopScheduleListCount As Integer = 0
             Dim iStopScheduleListCount As Integer = 0
             If MessageBox.Show("Are you sure you wish to remove the " & indices.Count & " selected items?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                For index = indices.Count - 1 To 0 Step -1
+                For index = selectedNames.Count - 1 To 0 Step -1
+                    Dim itemName As String = selectedNames(index)
+                    If Not ScheduleListObjectScheduleListItemList.Exists(Function(s) s.Name = itemName) Then Continue For
 
-                    iLoopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsALoopScheduleListItem(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
-                    iStopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsAStopScheduleListItem(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
+                    iLoopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsALoopScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
+                    iStopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsAStopScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
                     If iLoopScheduleListCount > 0 Or iStopScheduleListCount > 0 Then
-                        If MessageBox.Show(ScheduleListObjectScheduleListItemList(indices(index)).Name & " is referenced by " & iLoopScheduleListCount & " loop item(s) and " & iStopScheduleListCount & " Stop ScheduleList Item(s). If you continue, these item(s) will be removed. Do you wish to continue?", "Referenced", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            If iLoopScheduleListCount > 0 Then ManagerObject.ManagerRemoveLoopScheduleListItemsReferencingAScheduleListItem(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
-                            If iStopScheduleListCount > 0 Then ManagerObject.ManagerRemoveStopScheduleListItemsReferencingAScheduleListItem(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
-                            ManagerObject.ManagerRemoveScheduleListItemsInScheduleListItemList(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
+                        If MessageBox.Show(itemName & " is referenced by " & iLoopScheduleListCount & " loop item(s) and " & iStopScheduleListCount & " Stop ScheduleList Item(s). If you continue, these item(s) will be removed. Do you wish to continue?", "Referenced", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            If iLoopScheduleListCount > 0 Then ManagerObject.ManagerRemoveLoopScheduleListItemsReferencingAScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
+                            If iStopScheduleListCount > 0 Then ManagerObject.ManagerRemoveStopScheduleListItemsReferencingAScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
+                            ManagerObject.ManagerRemoveScheduleListItemsInScheduleListItemList(itemName, ScheduleListObjectScheduleListItemList)
                         End If
                     Else
-                        ManagerObject.ManagerRemoveScheduleListItemsInScheduleListItemList(ScheduleListObjectScheduleListItemList(indices(index)).Name, ScheduleListObjectScheduleListItemList)
+                        ManagerObject.ManagerRemoveScheduleListItemsInScheduleListItemList(itemName, ScheduleListObjectScheduleListItemList)
                     End If
 
                 Next
