@@ -876,6 +876,15 @@ Public Class FormScheduleListItem
                     RadioPlayForXSeconds.Enabled = False
                     RadioPlayFor24HourFormat.Enabled = False
 
+                    If RadioPlayForXSeconds.Checked Or RadioPlayFor24HourFormat.Checked Then
+                        RadioButtonPlayOnce.Checked = True
+                    End If
+
+                    TextBoxPlayForXSeconds.Enabled = False
+                    LabelPlayForXSeconds.Enabled = False
+                    TextBoxPlayFor24HourFormat.Enabled = False
+                    LabelPlayFor24HourFormat.Enabled = False
+
                     If RadioButtonPlayOnce.Checked Or RadioButtonPlayContinously.Checked Then
                         TextBoxRepeatXTimes.Enabled = False
                         LabelRepeatXTimes.Enabled = False
