@@ -2,9 +2,11 @@ Imports System.Speech.Synthesis
 
 Public Class FormTestSpeech
 
-    Dim TestSpeechSpeechSynthesizerObject As New SpeechSynthesizer
+    Dim TestSpeechSpeechSynthesizerObject As SpeechSynthesizer
+    Dim CurrentTestPrompt As Prompt
 
     Private Sub FormTestSpeech_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        TestSpeechSpeechSynthesizerObject = New SpeechSynthesizer
         Try
 
             Me.Text = Application.ProductName & " " & Application.ProductVersion & RegistrationObject.RegistrationMessage
@@ -40,6 +42,7 @@ Public Class FormTestSpeech
     ''' </summary>
     Private Sub SpeachComplete(sender As Object, e As System.Speech.Synthesis.SpeakCompletedEventArgs)
         Try
+            If e.Prompt IsNot CurrentTestPrompt Then Exit Sub
             ButtonPlay.Text = "Play"
             TestSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
         Catch ex As Exception
@@ -79,9 +82,9 @@ Public Class FormTestSpeech
                 If CheckBoxUseSSML.Checked = True Then
                     ' Only the body markup is typed by the user; the header and footer complete
                     ' the SSML document.
-                    TestSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxTestText.Text & ManagerObject.ManagerReturnSSMLFooter())
+                    CurrentTestPrompt = TestSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxTestText.Text & ManagerObject.ManagerReturnSSMLFooter())
                 Else
-                    TestSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxTestText.Text)
+                    CurrentTestPrompt = TestSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxTestText.Text)
                 End If
 
             ElseIf ButtonPlay.Text = "Stop Play" Then
@@ -89,6 +92,21 @@ Public Class FormTestSpeech
                 TestSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
             End If
 
+        Catch ex As Exception
+            CommonActionsObject.ExceptionHandler(ex, True, True)
+        End Try
+    End Sub
+
+    Private Sub FormTestSpeech_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Try
+            If TestSpeechSpeechSynthesizerObject IsNot Nothing Then
+                RemoveHandler TestSpeechSpeechSynthesizerObject.SpeakCompleted, AddressOf SpeachComplete
+                TestSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
+                TestSpeechSpeechSynthesizerObject.Dispose()
+                TestSpeechSpeechSynthesizerObject = Nothing
+            End If
+            CurrentTestPrompt = Nothing
+            ButtonPlay.Text = "Play"
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
         End Try
