@@ -7,7 +7,7 @@ Public Class FormViewItemDetails
 
 
         Try
-            Dim OpenFileDialogHandler As New OpenFileDialog
+            Using OpenFileDialogHandler As New OpenFileDialog
 
             OpenFileDialogHandler.FileName = ""
             OpenFileDialogHandler.Filter = "All Files [*.*]|*.*"
@@ -18,6 +18,7 @@ Public Class FormViewItemDetails
                 Me.TextBoxItemFilename.Text = OpenFileDialogHandler.FileName
 
             End If
+            End Using
 
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
@@ -58,7 +59,7 @@ Public Class FormViewItemDetails
 
     Private Sub buttonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonRefresh.Click
 
-        Dim AxWindowsMediaPlayer As AxWMPLib.AxWindowsMediaPlayer
+        Dim AxWindowsMediaPlayer As AxWMPLib.AxWindowsMediaPlayer = Nothing
         Dim _media As WMPLib.IWMPMedia
         Dim Details As List(Of String)
 
@@ -96,6 +97,8 @@ Public Class FormViewItemDetails
 
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
+        Finally
+            If AxWindowsMediaPlayer IsNot Nothing Then AxWindowsMediaPlayer.Dispose()
         End Try
 
     End Sub
