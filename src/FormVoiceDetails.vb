@@ -36,7 +36,7 @@ Public Class FormVoiceDetails
 
   Public Sub getVoiceInfo(ByVal voiceName As String)
     Try
-      Dim synth As New SpeechSynthesizer()
+      Using synth As New SpeechSynthesizer()
       Dim voices As ReadOnlyCollection(Of InstalledVoice) = synth.GetInstalledVoices()
       Dim audfamt As ReadOnlyCollection(Of System.Speech.AudioFormat.SpeechAudioFormatInfo)
 
@@ -68,6 +68,7 @@ Public Class FormVoiceDetails
           Next
         End If
       Next
+      End Using
     Catch ex As Exception
       CommonActionsObject.ExceptionHandler(ex, True, True)
     End Try
