@@ -251,7 +251,7 @@ Partial Public Class Manager
             Return temp
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return Nothing
+            Return -1
         End Try
     End Function
 
@@ -374,7 +374,7 @@ Partial Public Class Manager
             Return temp
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return Nothing
+            Return -1
         End Try
     End Function
 
