@@ -12,6 +12,7 @@ Partial Public Class Manager
     Public Sub CreatePackageFromObject(ByVal FileName As String, ByVal ObjectForPackage As Object)
         ' Application.ProductVersion is passed to each save call, so every saved file carries the
         ' version of the running program.
+        Dim WorkingFolder As String = Nothing
         Try
             'Local declarations
             Dim TempFolder As String
@@ -25,6 +26,8 @@ Partial Public Class Manager
                 'Generate a unique folder name
                 TempFolder = ModuleManager.CommonActionsObject.CalculateAndReturnUniqueFolderName(TempFolder)
             End If
+            'Remember the working folder so it can be removed when done
+            WorkingFolder = TempFolder
             'Add the file name without the file extension to the temp folder name
             TempFolder &= ModuleManager.CommonActionsObject.RemoveFileExtensionFromFileName(ModuleManager.CommonActionsObject.GetFileNameFullFileNamePath(FileName)) & "\"
             'Create the temp working folder
@@ -227,6 +230,13 @@ Partial Public Class Manager
             ' Nothing is rethrown, so the caller sees a normal return. Entries added before the
             ' failure stay in the archive.
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
+        Finally
+            'Remove the temp working folder and its copied files
+            Try
+                If WorkingFolder IsNot Nothing AndAlso System.IO.Directory.Exists(WorkingFolder) Then System.IO.Directory.Delete(WorkingFolder, True)
+            Catch
+                'A folder that cannot be removed is left in place
+            End Try
         End Try
     End Sub
 
