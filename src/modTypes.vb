@@ -283,6 +283,9 @@ Public Class ApplicationVersion
 
             If WebText = "Error" Or WebText = "" Then
                 WebText = GetWebFile(_VersionFileLocationTwo & ApplicationName & _VersionInformationFileName)
+                If WebText = "Error" Or WebText = "" Then
+                    Exit Sub
+                End If
             End If
 
             Dim WebTextArray As String() = Split(WebText, _VersionSeperatorString)
