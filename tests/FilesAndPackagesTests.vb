@@ -66,8 +66,11 @@ Public Class FilesAndPackagesTests
         SoundObject.FileName = SoundFileName
         Dim PackageFile As String = Manager.ManagerFolderPathToPackagesFolder & SoundObject.Name & ".pgf"
 
+        Dim FilesBefore As String() = Directory.GetFiles(Manager.ManagerFolderPathToPackagesFolder, "*", SearchOption.AllDirectories)
         Manager.CreatePackageFromObject(PackageFile, SoundObject)
         Assert.True(Manager.VerifyPackage(PackageFile))
+        ' The folder that the package was put together in is gone: only the package is new.
+        Assert.EndsWith(SoundObject.Name & ".pgf", Assert.Single(Directory.GetFiles(Manager.ManagerFolderPathToPackagesFolder, "*", SearchOption.AllDirectories).Except(FilesBefore)))
 
         ' The steps of OpenAndExtractPackage before AddPackageItemsToLists (which asks the user).
         Dim Destination As String = Manager.ManagerFolderPathToPackagesFolder & "Opened " & Guid.NewGuid().ToString("N") & "\"
@@ -107,35 +110,6 @@ Public Class FilesAndPackagesTests
         Directory.CreateDirectory(Folder)
         Assert.Equal(Folder.TrimEnd("\"c) & "(1)\", ModuleManager.CommonActionsObject.CalculateAndReturnUniqueFolderName(Folder))
     End Sub
-
-    ''' <summary>
-    ''' Answers the program's message boxes and file dialog in turn, as a user would while the program waits on
-    ''' them: a box with the button of the next answer, the file dialog with the next answer as its file name. A
-    ''' box past the answers is closed with its first button and its caption kept in Unexpected.
-    ''' </summary>
-    Private Shared Function AnswerDialogs(Answers As Queue(Of String), Unexpected As List(Of String)) As Timer
-        Dim Answerer As New Timer With {.Interval = 100}
-        AddHandler Answerer.Tick,
-            Sub()
-                For Each Dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button)().ToList()
-                    If Dialog.GetType().Name = "MessageBoxForm" Then
-                        If Answers.Count = 0 Then
-                            Unexpected.Add(Dialog.Text)
-                            Buttons.First().PerformClick()
-                        Else
-                            Dim Answer As String = Answers.Dequeue()
-                            Buttons.First(Function(b) b.Text = Answer).PerformClick()
-                        End If
-                    ElseIf Dialog.GetType().Name = "DialogForm" Then
-                        Dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Answers.Dequeue()
-                        Buttons.First(Function(b) b.Text = "Open").PerformClick()
-                    End If
-                Next
-            End Sub
-        Answerer.Start()
-        Return Answerer
-    End Function
 
     <Fact>
     Public Sub AuthorOpenedFromItsFileAndAddedToTheListIsRenamedInTheEditorInPlaceOfTheAddedEntry()

@@ -83,6 +83,26 @@ Public Class SamplesAndSoundsTests
     End Sub
 
     <Fact>
+    Public Sub ReloadingTheSamplesWhileTheyAreListedLeavesOneCopyOfEach()
+        InstallSamples()
+        ModuleManager.StartUp()
+        Dim Manager As Manager = ModuleManager.ManagerObject
+        Dim AuthorNames As String() = Manager.ManagerGetListOfAuthorNames().ToArray
+        Dim Unexpected As New List(Of String)
+
+        ' Authors > Reload Samples, Yes.
+        Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Yes"}), Unexpected)
+            Dim Authors As New FormListOfAuthors
+            Authors.Show()
+            CType(Member(Authors, "ButtonReloadSamples"), Button).PerformClick()
+            Authors.Close()
+        End Using
+
+        Assert.Empty(Unexpected)
+        Assert.Equal(AuthorNames, Manager.ManagerGetListOfAuthorNames().ToArray)
+    End Sub
+
+    <Fact>
     Public Sub AnAddedResourceSoundIsCopiedAndListedWithItsLength()
         ModuleManager.StartUp()
         Dim Manager As Manager = ModuleManager.ManagerObject

@@ -312,6 +312,31 @@ Public Class ScheduleEditorTests
     End Sub
 
     <Fact>
+    Public Sub RemovingSelectedScheduleListItemsTakesTheLoopsThatPointAtThemAndLeavesTheOthers()
+        StartWithAnAuthor()
+        Dim Editor As New FormScheduleList
+        Dim Unexpected As New List(Of String)
+        Try
+            Editor.Show()
+            ' A Loop may stand before the item that it goes back to.
+            Editor.ScheduleListObjectScheduleListItemList = New List(Of ScheduleListItem) From {
+                NewListItem("Again", "Loop", "Target"), NewListItem("First", "Wait", ""), NewListItem("Second", "Wait", ""), NewListItem("Target", "Wait", "")}
+            Dim Items As ListView = Find(Of ListView)(Editor, "ListViewListOfScheduleListItems")
+            Editor.LoadAllScheduleListItemsToListView(Items, Editor.ScheduleListObjectScheduleListItemList)
+            Items.Items(1).Selected = True
+            Items.Items(3).Selected = True
+            ' Yes to removing the two selected items, Yes to removing the Loop that points at Target.
+            Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Yes", "Yes"}), Unexpected)
+                Find(Of Button)(Editor, "ButtonRemoveItems").PerformClick()
+            End Using
+        Finally
+            Editor.Close()
+        End Try
+        Assert.Empty(Unexpected)
+        Assert.Equal({"Second"}, Editor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub ExportXMLWritesOneFilePerObjectWithoutOverwriting()
         StartWithAnAuthor()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "ScheduleXml" & Guid.NewGuid.ToString("N"))

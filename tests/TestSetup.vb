@@ -93,4 +93,33 @@ Friend Module WindowTestSupport
         Return Condition()
     End Function
 
+    ''' <summary>
+    ''' Answers the program's message boxes and file dialog in turn, as a user would while the program waits on
+    ''' them: a box with the button of the next answer, the file dialog with the next answer as its file name. A
+    ''' box past the answers is closed with its first button and its caption kept in Unexpected.
+    ''' </summary>
+    Friend Function AnswerDialogs(Answers As Queue(Of String), Unexpected As List(Of String)) As System.Windows.Forms.Timer
+        Dim Answerer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Answerer.Tick,
+            Sub()
+                For Each Dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button)().ToList()
+                    If Dialog.GetType().Name = "MessageBoxForm" Then
+                        If Answers.Count = 0 Then
+                            Unexpected.Add(Dialog.Text)
+                            Buttons.First().PerformClick()
+                        Else
+                            Dim Answer As String = Answers.Dequeue()
+                            Buttons.First(Function(b) b.Text = Answer).PerformClick()
+                        End If
+                    ElseIf Dialog.GetType().Name = "DialogForm" Then
+                        Dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Answers.Dequeue()
+                        Buttons.First(Function(b) b.Text = "Open").PerformClick()
+                    End If
+                Next
+            End Sub
+        Answerer.Start()
+        Return Answerer
+    End Function
+
 End Module
