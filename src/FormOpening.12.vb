@@ -442,7 +442,7 @@ Partial Public Class FormOpening
             Return -1
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return Nothing
+            Return -1
         End Try
 
     End Function

@@ -498,8 +498,7 @@ Partial Public Class FormOpening
 
     ''' <summary>
     ''' Returns the index of the first "DreamScript" item whose synthesizer is this exact instance,
-    ''' or -1 when none matches. On an exception it returns 0, which is also the index of the first
-    ''' item.
+    ''' or -1 when none matches or on an exception.
     ''' </summary>
     Private Function GetIndexOfSpeechSynthesizerObjectInPlayingScheduleList(ByVal SpeechSynthesizerObject As Synthesis.SpeechSynthesizer) As Integer
         Try
@@ -515,7 +514,7 @@ Partial Public Class FormOpening
             Return -1
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -536,7 +535,7 @@ Partial Public Class FormOpening
             Return -1
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -557,12 +556,12 @@ Partial Public Class FormOpening
             Return -1
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
-    ''' Sound item lookup in the schedule: -1 when no item matches, 0 on an exception.
+    ''' Sound item lookup in the schedule: -1 when no item matches or on an exception.
     ''' </summary>
     Private Function GetIndexOfAxWindowsMediaPlayerObjectInPlayingScheduleList(ByVal AxWindowsMediaPlayerObject As AxWMPLib.AxWindowsMediaPlayer) As Integer
         Try
@@ -578,7 +577,7 @@ Partial Public Class FormOpening
             Return -1
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 

@@ -27,7 +27,7 @@ Partial Public Class Manager
 
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -249,7 +249,7 @@ Partial Public Class Manager
 
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -408,7 +408,7 @@ Partial Public Class Manager
 
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 

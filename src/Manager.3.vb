@@ -385,8 +385,8 @@ Partial Public Class Manager
     End Function
 
     ''' <summary>
-    ''' The result is the first index whose Name matches, or -1 if none does. After an exception the
-    ''' result is 0, which cannot be told apart from the first item.
+    ''' The result is the first index whose Name matches, or -1 if none does. An exception also gives
+    ''' -1, so it is never mistaken for the first item.
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListItemInScheduleListItemList(ByVal StringScheduleListItemName As String, ByVal ScheduleListItemList As List(Of ScheduleListItem)) As Integer
         Try
@@ -394,8 +394,7 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            ' This 0 is returned only after the handler has run, not for a name that is not found.
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -530,7 +529,7 @@ Partial Public Class Manager
 
     ''' <summary>
     ''' Only the first dream script with the name is found, because name uniqueness is kept by the
-    ''' checks above. The result is -1 when none matches and 0 after an exception.
+    ''' checks above. The result is -1 when none matches or after an exception.
     ''' </summary>
     Public Function ManagerGetIndexOfDreamScriptInDreamScriptList(ByVal stringDreamScriptName As String) As Integer
         Try
@@ -538,12 +537,12 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
-    ''' The result is -1 when no schedule list matches and 0 after an exception.
+    ''' The result is -1 when no schedule list matches or after an exception.
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListInScheduleListList(ByVal stringScheduleListName As String) As Integer
         Try
@@ -551,7 +550,7 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
@@ -565,13 +564,13 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
     ''' This searches the ItemList of the schedule list passed in. If ScheduleListObject is Nothing,
-    ''' the call throws and 0 is returned after the handler runs.
+    ''' the call throws and -1 is returned after the handler runs.
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListItemInScheduleListObjectScheduleListItemList(ByVal stringScheduleListItemName As String, ByVal ScheduleListObject As ScheduleList) As Integer
         Try
@@ -579,12 +578,12 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
-    ''' The result is -1 when no wait matches and 0 after an exception.
+    ''' The result is -1 when no wait matches or after an exception.
     ''' </summary>
     Public Function ManagerGetIndexOfWaitInWaitList(ByVal stringWaitName As String) As Integer
         Try
@@ -592,13 +591,13 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
     ''' SaveEditedAuthor depends on this returning the position of the old name. The result is -1
-    ''' when no author matches and 0 after an exception.
+    ''' when no author matches or after an exception.
     ''' </summary>
     Public Function ManagerGetIndexOfAuthorInAuthorList(ByVal stringAuthorName As String) As Integer
         Try
@@ -606,12 +605,12 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 
     ''' <summary>
-    ''' The result is -1 when no sound matches and 0 after an exception.
+    ''' The result is -1 when no sound matches or after an exception.
     ''' </summary>
     Public Function ManagerGetIndexOfSoundInSoundList(ByVal stringSoundName As String) As Integer
         Try
@@ -619,7 +618,7 @@ Partial Public Class Manager
             Return i
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return 0
+            Return -1
         End Try
     End Function
 

@@ -313,9 +313,8 @@ Partial Public Class Manager
             Return intIndex
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            ' Nothing converts to 0 for an Integer, so an exception looks the same as a match at
-            ' the first position. Only a miss gives -1.
-            Return Nothing
+            ' As for a miss, -1 is returned, so an exception is not taken for the first position.
+            Return -1
         End Try
     End Function
 

@@ -41,9 +41,8 @@ Imports System.Runtime.Serialization.Formatters.Binary
         End Try
     End Function
     ''' <summary>
-    ''' When names repeat, the first match wins. FindIndex gives -1 when there is no match. After an
-    ''' exception, Return Nothing in an Integer function yields 0, which is the same as a match at
-    ''' the first position.
+    ''' When names repeat, the first match wins. FindIndex gives -1 when there is no match. An
+    ''' exception also gives -1, so it is not taken for a match at the first position.
     ''' </summary>
     Public Function GetIndexOfColumnHeaderObjectInColumnHeaderObjectList(ByVal ColumnHeaderObjectName As String, ByVal ListOfColumnHeaderObjects As System.Collections.Generic.List(Of System.Windows.Forms.ColumnHeader)) As Integer
         Try
@@ -52,7 +51,7 @@ Imports System.Runtime.Serialization.Formatters.Binary
             Return Index
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
-            Return Nothing
+            Return -1
         End Try
     End Function
     Public Function GetColumnHeaderObjectFromColumnHeaderObjectListViaName(ByVal ColumnHeaderObjectName As String, ByVal ListOfColumnHeaderObjects As System.Collections.Generic.List(Of System.Windows.Forms.ColumnHeader)) As System.Windows.Forms.ColumnHeader
