@@ -28,7 +28,11 @@ Partial Public Class FormOpening
                             If ReturnedObject.GetType.Name = "Wait" Then
                                 OpeningWaitObject = ReturnedObject
 
-                                If MessageBox.Show("Do you wish to add this Wait to the current list of Waits?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Wait to the current list of Waits?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                    Exit Sub
+                                End If
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                     If Not ManagerObject.ManagerIsWaitNameUnique(OpeningWaitObject.Name, False, "") Then
 
                                         ListOfWaitNames = ManagerObject.ManagerGetListOfWaitNames()
@@ -100,7 +104,11 @@ Partial Public Class FormOpening
                             If ReturnedObject.GetType.Name = "ScheduleListItem" Then
                                 OpeningScheduleListItemObject = ReturnedObject
 
-                                If MessageBox.Show("Do you wish to add this ScheduleList Item to the current list of ScheduleList Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this ScheduleList Item to the current list of ScheduleList Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                    Exit Sub
+                                End If
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
 
                                     If Not ManagerObject.ManagerIsScheduleListItemNameUnique(OpeningScheduleListItemObject.Name, False, "") Then
                                         ListOfScheduleListItemNames = ManagerObject.ManagerGetListOfScheduleListItemNames()
@@ -172,7 +180,11 @@ Partial Public Class FormOpening
                             If ReturnedObject.GetType.Name = "ScheduleList" Then
                                 OpeningScheduleListObject = ReturnedObject
 
-                                If MessageBox.Show("Do you wish to add this ScheduleList to the current list of ScheduleLists?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this ScheduleList to the current list of ScheduleLists?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                    Exit Sub
+                                End If
+                                If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                     If Not ManagerObject.ManagerIsScheduleListNameUnique(OpeningScheduleListObject.Name, False, "") Then
                                         ListOfScheduleListNames = ManagerObject.ManagerGetListOfScheduleListNames()
                                         AddAnyway = CommonActionsObject.CalculateAndGenerateUniqueName(OpeningScheduleListObject.Name, ListOfScheduleListNames, False)

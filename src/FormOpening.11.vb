@@ -221,7 +221,11 @@ Partial Public Class FormOpening
                             'Import Schedule to Schedule List
                             Dim Schedule1 As Schedule = CType(Schedule, Schedule)
 
-                            If MessageBox.Show("Do you wish to add this Schedule to the current list of Schedules?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Schedule to the current list of Schedules?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 If ManagerObject.ManagerIsScheduleNameUnique(Schedule1.Name, ManagerObject.ManagerListOfSchedules, "") = False Then
 
                                     Dim NameList As List(Of String) = ManagerObject.ManagerGetListOfScheduleNames
@@ -301,7 +305,11 @@ Partial Public Class FormOpening
                         If ScheduleItem.GetType.Name = "ScheduleItem" Then
                             'Import ScheduleItem to Schedule Item List
                             Dim ScheduleItem1 As ScheduleItem = CType(ScheduleItem, ScheduleItem)
-                            If MessageBox.Show("Do you wish to add this Schedule Item to the current list of Schedule Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Schedule Item to the current list of Schedule Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 If ManagerObject.ManagerIsScheduleItemNameUnique(ScheduleItem1.Name, ManagerObject.ManagerListOfScheduleItems, False, "") = False Then
 
                                     Dim NameList As List(Of String) = ManagerObject.ManagerGetListOfScheduleItemNamesFromAScheduleItemList(ManagerObject.ManagerListOfScheduleItems)

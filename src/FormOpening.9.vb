@@ -271,10 +271,14 @@ Partial Public Class FormOpening
                             Dim AuthorObjectTemp As Author = CType(DeserializationTemp, Author)
 
                             'Ask the user if they wish to add the retrieved Author to the current list:
-                            If MessageBox.Show("Do you wish to add this Author to the current list of Authors?",
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Author to the current list of Authors?",
                                               "Add",
                                               MessageBoxButtons.YesNoCancel,
-                                              MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                              MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 'Check if the Name is Unique:
                                 If Not (ModuleManager.ManagerObject.ManagerIsAuthorNameUnique(AuthorObjectTemp.Name, False, "", ModuleManager.ManagerObject.ManagerListOfAuthors)) Then
                                     'Automatically change the Name of the Author:
@@ -425,10 +429,14 @@ Partial Public Class FormOpening
                             Dim SoundObjectTemp As Sound = CType(DeserializationTemp, Sound)
 
                             'Ask the user if they wish to add the retrieved Sound to the current list:
-                            If MessageBox.Show("Do you wish to add this Sound to the current list of Sounds?",
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Sound to the current list of Sounds?",
                                               "Add",
                                               MessageBoxButtons.YesNoCancel,
-                                              MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                              MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 'Check if the Name is Unique:
                                 If Not (ModuleManager.ManagerObject.ManagerIsSoundNameUnique(SoundObjectTemp.Name, False, "")) Then
                                     'Automatically change the Name of the Sound:

@@ -384,7 +384,11 @@ Public Class FormSchedule
                             Dim ScheduleItemFromFileForList As ScheduleItem = CType(ScheduleItemObjectFromFile, ScheduleItem).Clone
                             Dim ScheduleItemFromFileForForm As ScheduleItem = CType(ScheduleItemObjectFromFile, ScheduleItem).Clone
 
-                            If MessageBox.Show("Do you wish to add this Schedule Item to the current list of Schedule Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Schedule Item to the current list of Schedule Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If AddMessageBoxResult = DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = DialogResult.Yes Then
                                 'Check if the Schedule Item object's name is unique in the Schedule Item list. If not, ask to rename. If Yes, add to Schedule Item list
                                 If ManagerObject.ManagerIsScheduleItemNameUnique(ScheduleItemFromFileForList.Name, ManagerObject.ManagerListOfScheduleItems, False, "") = False Then
                                     Dim listOfSchedulesItemNames As List(Of String) = ManagerObject.ManagerGetListOfScheduleItemNamesFromAScheduleItemList(ManagerObject.ManagerListOfScheduleItems)

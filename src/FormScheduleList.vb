@@ -348,7 +348,11 @@ Public Class FormScheduleList
                             Dim LoadedScheduleListItemObject As ScheduleListItem = CType(objects, ScheduleListItem).Clone
                             Dim ObjectScheduleListItem As ScheduleListItem = CType(objects, ScheduleListItem).Clone
 
-                            If MessageBox.Show("Do you wish to add this ScheduleList Item to the current list of ScheduleList Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                            Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this ScheduleList Item to the current list of ScheduleList Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
+                                Exit Sub
+                            End If
+                            If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
                                 If Not ManagerObject.ManagerIsScheduleListItemNameUnique(LoadedScheduleListItemObject.Name, False, "") Then
                                     Dim listNameOfScheduleListItems As List(Of String) = ManagerObject.ManagerGetListOfScheduleListItemNames()
                                     Dim UniqueName As String = CommonActionsObject.CalculateAndGenerateUniqueName(LoadedScheduleListItemObject.Name, listNameOfScheduleListItems, False)
