@@ -59,6 +59,8 @@ Partial Public Class FormOpening
                                     FormWait.LoadWaitObjectDetailsToForm(OpeningWaitObject, False, "")
                                 End If
 
+                            Else
+                                MessageBox.Show("The selected file is not a valid Wait file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                         Else
                             MessageBox.Show("The selected file is not a valid Wait file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -135,6 +137,8 @@ Partial Public Class FormOpening
                                     FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(OpeningScheduleListItemObject, False, False, 0, "")
                                 End If
 
+                            Else
+                                MessageBox.Show("The selected file is not a valid ScheduleList Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                         Else
                             MessageBox.Show("The selected file is not a valid ScheduleList Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -210,6 +214,8 @@ Partial Public Class FormOpening
                                     FormScheduleList.LoadScheduleListObjectDetailsToForm(OpeningScheduleListObject, False, "")
                                 End If
 
+                            Else
+                                MessageBox.Show("The selected file is not a valid ScheduleList file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
                         Else
                             MessageBox.Show("The selected file is not a valid ScheduleList file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -259,6 +259,8 @@ Partial Public Class FormOpening
 
                             End If
 
+                        Else
+                            MessageBox.Show("The selected file is not a valid Schedule file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Schedule file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -343,6 +345,8 @@ Partial Public Class FormOpening
                             End If
 
 
+                        Else
+                            MessageBox.Show("The selected file is not a valid Schedule Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Schedule Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -319,6 +319,9 @@ Partial Public Class FormOpening
 
                             'Update the all Author ComboBoxes:
                             ModuleManager.ManagerObject.RefreshAllAuthorComboBoxItems()
+                        Else
+                            MessageBox.Show("The selected file is not a valid Author file", "Valid",
+                                            MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Author file", "Valid",
@@ -474,6 +477,9 @@ Partial Public Class FormOpening
                                 End If
                                 FormSound.LoadSoundObjectDetailsToForm(SoundObjectTemp, False, "")
                             End If
+                        Else
+                            MessageBox.Show("The selected file is not a valid Sound file", "Valid",
+                                            MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Sound file", "Valid",

@@ -431,6 +431,8 @@ Public Class FormSchedule
                                     Me.AddScheduleItemObjectToScheduleItemList(ScheduleItemFromFileForForm)
                                 End If
                             End If
+                        Else
+                            MessageBox.Show("The selected file is not a valid Schedule Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     Else
                         MessageBox.Show("The selected file is not a valid Schedule Item file", "Valid", MessageBoxButtons.OK, MessageBoxIcon.Information)
