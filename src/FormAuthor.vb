@@ -537,18 +537,22 @@ Public Class FormAuthor
 
                     Else
 
-                        ' Only No, Cancel or closing the prompt differ from Yes; none of them
-                        ' stops the save.
+                        ' Only No, Cancel or closing the prompt differ from Yes. No still saves;
+                        ' Cancel or closing the prompt stops the save and leaves the form open.
                         If CheckBoxLocked.Checked Then
                             ' Ask the user if they want to lock the fie, 
-                            Dim ShouldLock As Boolean = MessageBox.Show("You have selected to lock this object. If this " &
+                            Dim LockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this " &
                                                                     "object is locked, it cannot be edited. Are you sure you " &
                                                                     "wish to lock this object?", "Locked",
-                                                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes
-                            ' Without a Yes, IsLocked is not assigned, so it keeps whatever value
+                                                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                            Dim ShouldLock As Boolean = LockAnswer = DialogResult.Yes
+                            ' After No, IsLocked is not assigned, so it keeps whatever value
                             ' the object already had.
                             If ShouldLock Then
                                 .IsLocked = True
+                            ElseIf LockAnswer = DialogResult.Cancel Then
+                                SetAllControlValidation(False)
+                                Return Nothing
                             Else
                                 ' NB do not disable the locked checkbox, as the user can toggle themselves
                             End If

@@ -153,11 +153,15 @@ Public Class FormBasicDreamScript
                         .IsASample = _IsDreamScriptASample
                     End If
 
-                    ' If the user answers No or Cancel, IsLocked keeps whatever value _DreamScript
-                    ' already had.
+                    ' If the user answers No, IsLocked keeps whatever value _DreamScript already
+                    ' had. Cancel returns Nothing, so nothing is saved and the form stays open.
                     If CheckBoxLocked.Checked = True Then
-                        If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
+                        Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        If lockAnswer = DialogResult.Yes Then
                             .IsLocked = True
+                        ElseIf lockAnswer = DialogResult.Cancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
                         Else
                             ' the object shall remain unlocked
                         End If

@@ -358,11 +358,15 @@ Public Class FormCATSchedule
                 NewSchedule.IsCreatedFromBetaVersion = ManagerObject.ManagerIsBetaVersion
 
                 If CheckBoxLocked.Checked = True Then
-                    ' Only Yes locks the schedule. No and Cancel leave IsLocked unassigned, and
-                    ' the schedule is still created.
-                    Dim result As Boolean = CBool(MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes)
+                    ' Only Yes locks the schedule. No leaves IsLocked unassigned, and the
+                    ' schedule is still created. Cancel returns Nothing and nothing is created.
+                    Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    Dim result As Boolean = CBool(lockAnswer = System.Windows.Forms.DialogResult.Yes)
                     If result = True Then
                         NewSchedule.IsLocked = True
+                    ElseIf lockAnswer = System.Windows.Forms.DialogResult.Cancel Then
+                        SetAllControlValidation(False)
+                        Return Nothing
                     End If
                 Else
                     NewSchedule.IsLocked = False

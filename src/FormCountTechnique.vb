@@ -207,10 +207,14 @@ Public Class FormCountTechnique
                     End If
                     'Check if object lock state has been changed. If true, and locked is checked, show warning
                     If CheckBoxLocked.Checked = True Then
-                        ' Answering No or Cancel leaves IsLocked at the value the held object
-                        ' already had.
-                        If (MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes) Then
+                        ' Answering No leaves IsLocked at the value the held object already had.
+                        ' Cancel returns Nothing, so nothing is saved and the form stays open.
+                        Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        If (lockAnswer = System.Windows.Forms.DialogResult.Yes) Then
                             .IsLocked = True
+                        ElseIf lockAnswer = System.Windows.Forms.DialogResult.Cancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
                         Else
 
                         End If

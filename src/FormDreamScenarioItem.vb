@@ -209,9 +209,9 @@ Public Class FormDreamScenarioItem
     Public Function ReturnDreamScenarioItemObjectFromFormControls() As DreamScenarioItem
 
         ' Builds the item from the controls and returns Nothing when child validation fails or an
-        ' exception occurs. A ticked Locked box asks the user first; any answer but Yes saves the
-        ' item unlocked and unticks the box. CausesValidation is turned on only for the check and
-        ' turned off again once it has run.
+        ' exception occurs. A ticked Locked box asks the user first; No saves the item unlocked
+        ' and unticks the box, and Cancel returns Nothing. CausesValidation is turned on only for
+        ' the check and turned off again once it has run.
         Try
 
             'Set CausesValidation to true on all controls inside of this form
@@ -271,10 +271,17 @@ Public Class FormDreamScenarioItem
                 If CheckBoxLocked.Checked = True Then
 
                     'If locked, ask the user whether to lock down the file or not
-                    If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                    Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    If lockAnswer = Windows.Forms.DialogResult.Yes Then
 
                         'Yes, the user wants the object locked
                         tempDreamScenarioItem.IsLocked = True
+
+                    ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+
+                        'Cancel, do not save
+                        SetAllControlValidation(False)
+                        Return Nothing
 
                     Else
 

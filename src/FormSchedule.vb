@@ -71,8 +71,12 @@ Public Class FormSchedule
                     .Version = New Version(ComboBoxVersion.Text)
                     .DateModified = Now()
                     If CheckBoxLocked.Checked = True Then
-                        If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = vbYes Then
+                        Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        If lockAnswer = vbYes Then
                             .IsLocked = True
+                        ElseIf lockAnswer = vbCancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
                         Else
                             'Do nothing
                         End If

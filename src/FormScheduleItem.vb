@@ -78,11 +78,15 @@ Public Class FormScheduleItem
                         .DateCreated = Now
                         .Author = ManagerObject.ManagerGetAuthorFromListOfAuthors(ComboBoxAuthor.Text, True)
                     End If
-                    ' Only a Yes answer sets IsLocked. Any other answer leaves the value the item
-                    ' already had.
+                    ' Only a Yes answer sets IsLocked. No leaves the value the item already had;
+                    ' Cancel returns Nothing, so nothing is saved.
                     If CheckBoxLocked.Checked = True Then
-                        If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        If lockAnswer = Windows.Forms.DialogResult.Yes Then
                             .IsLocked = True
+                        ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
                         Else
                         End If
                     Else

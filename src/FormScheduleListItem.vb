@@ -486,11 +486,15 @@ Public Class FormScheduleListItem
                         .Author = ManagerObject.ManagerGetAuthorFromListOfAuthors(ComboBoxScheduleListItemAuthor.Text, True)
                     End If
 
-                    ' Only a Yes answer sets IsLocked. No or Cancel leave the value the object
-                    ' already had, and the build still succeeds.
+                    ' Only a Yes answer sets IsLocked. No leaves the value the object already
+                    ' had, and the build still succeeds. Cancel returns Nothing.
                     If CheckBoxLocked.Checked Then
-                        If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        If lockAnswer = Windows.Forms.DialogResult.Yes Then
                             .IsLocked = True
+                        ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
                         Else
 
                         End If

@@ -175,11 +175,15 @@ Public Class FormSound
                     Comm.DateCreated = Now
                     Comm.Author = ManagerObject.ManagerGetAuthorFromListOfAuthors(ComboBoxAuthor.Text, True)
                 End If
-                ' Any answer other than Yes leaves IsLocked as it already was on the loaded
-                ' object.
+                ' No leaves IsLocked as it already was on the loaded object. Cancel returns
+                ' Nothing, so nothing is saved.
                 If CheckBoxLocked.Checked = True Then
-                    If MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                    Dim lockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                    If lockAnswer = Windows.Forms.DialogResult.Yes Then
                         Comm.IsLocked = True
+                    ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+                        SetAllControlValidation(False)
+                        Return Nothing
                     Else
 
                     End If

@@ -294,15 +294,20 @@ Public Class FormWBTBSchedule
                 'If object is locked, warn the user that they will not be able to edit the
                 ' object if they lock it
                 If CheckBoxLocked.Checked Then
-                    ' Only Yes locks the item. No and Cancel leave IsLocked unset and the schedule
-                    ' is still returned and used.
-                    If MessageBox.Show("You have selected to lock this object. If " & _
+                    ' Only Yes locks the item. No leaves IsLocked unset and the schedule is
+                    ' still returned and used. Cancel returns Nothing.
+                    Dim lockAnswer As DialogResult = _
+                       MessageBox.Show("You have selected to lock this object. If " & _
                                        "this object is locked, it cannot be edited. " & _
                                        "Are you sure you wish to lock this object?", _
                                         "Locked", _
                                         MessageBoxButtons.YesNoCancel, _
-                                        MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                                        MessageBoxIcon.Question)
+                    If lockAnswer = Windows.Forms.DialogResult.Yes Then
                         recordNewSchedule.IsLocked = True
+                    ElseIf lockAnswer = Windows.Forms.DialogResult.Cancel Then
+                        SetAllControlValidation(False)
+                        Return Nothing
                     End If
                 Else
                     recordNewSchedule.IsLocked = False

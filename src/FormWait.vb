@@ -192,10 +192,15 @@ Public Class FormWait
 
                     'Locked Status
                     If CheckBoxLocked.Checked = True Then
-                        ' Only Yes locks the Wait. No or Cancel leave IsLocked at its previous
-                        ' value, and the save still goes ahead.
-                        Dim ReturnVal As Boolean = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes
+                        ' Only Yes locks the Wait. No leaves IsLocked at its previous value, and
+                        ' the save still goes ahead. Cancel returns Nothing and nothing is saved.
+                        Dim LockAnswer As DialogResult = MessageBox.Show("You have selected to lock this object. If this object is locked, it cannot be edited. Are you sure you wish to lock this object?", "Locked", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                        Dim ReturnVal As Boolean = LockAnswer = Windows.Forms.DialogResult.Yes
                         If ReturnVal = True Then .IsLocked = True
+                        If LockAnswer = Windows.Forms.DialogResult.Cancel Then
+                            SetAllControlValidation(False)
+                            Return Nothing
+                        End If
                     Else
                         .IsLocked = False
                     End If
