@@ -78,8 +78,8 @@ Public Class FormListOfAuthors
                 SelectedItemName = lvi.Text
             Next
             Dim ListItemNames As New List(Of String)
-            For Each lvi As ListViewItem In listviewItemList.Items
-                ListItemNames.Add(lvi.Text)
+            For Each ItemName As String In ManagerObject.ManagerGetListOfAuthorNames()
+                ListItemNames.Add(ItemName)
             Next
             Dim current_name As String = ""
             For Each lvi As ListViewItem In listviewItemList.SelectedItems

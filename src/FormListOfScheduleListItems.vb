@@ -262,8 +262,8 @@ Public Class FormListOfScheduleListItems
 
             'List all the names of the items in the list
             Dim itemlist As New List(Of String)
-            For Each item As ListViewItem In listviewItemList.Items
-                itemlist.Add(item.Text)
+            For Each ListItemName As String In ModuleManager.ManagerObject.ManagerGetListOfScheduleListItemNames()
+                itemlist.Add(ListItemName)
             Next
 
             'Checks for selected item and generates unique name

@@ -195,8 +195,8 @@ Public Class FormListOfSounds
                     OriginalName = item.Text
                 Next
                 Dim NameList As New List(Of String)
-                For Each item As ListViewItem In listviewItemList.Items
-                    NameList.Add(item.Text)
+                For Each ItemName As String In ManagerObject.ManagerGetListOfSoundNames()
+                    NameList.Add(ItemName)
                 Next
                 Dim Name As String = ""
                 For Each item As ListViewItem In listviewItemList.SelectedItems

@@ -219,8 +219,8 @@ Public Class FormListOfWaits
 
             'Get a list of current names'
             Dim listOfWaitNames As New List(Of String)
-            For Each listitem As ListViewItem In listviewItemList.Items
-                listOfWaitNames.Add(listitem.Text)
+            For Each WaitName As String In ManagerObject.ManagerGetListOfWaitNames()
+                listOfWaitNames.Add(WaitName)
             Next
 
             'Need to get a copy name'
