@@ -570,6 +570,7 @@ Public Class FormListOfCountTechniques
                         For Each TechniqueObjectInList As CountTechnique In _ListForFile
                             'What happens if there is already a count technique with that name?
                             If Not ManagerObject.IsCountTechniqueObjectNameUniqueInCountTechniqueObjectList(TechniqueObjectInList.Name, _ListOfCountTechniques, "") Then
+                                If ManagerObject.GetCountTechniqueObjectFromCountTechniqueObjectListViaName(TechniqueObjectInList.Name, _ListOfCountTechniques).IsASample = True Then Continue For
                                 Dim ListOfCountTechniques As List(Of String) = ManagerObject.GetListOfCountTechniqueNames()
                                 Dim NewName As String = CommonActionsObject.CalculateAndGenerateUniqueName(TechniqueObjectInList.Name, ListOfCountTechniques, False)
                                 TechniqueObjectInList.Name = NewName

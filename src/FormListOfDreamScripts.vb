@@ -522,14 +522,15 @@ Public Class FormListOfDreamScripts
             If Result = True Then
                 Dim OpenObject As Object = ModuleManager.SerializationClassLibraryObject.DeserializeDESObjectFromFile(pathToDreamScriptFolder)
                 If Not OpenObject Is Nothing Then
-                    ' Reloading adds the samples to the current list and does not replace it. Any
-                    ' sample whose name is already present is added again under a generated unique
-                    ' name, so each reload can add another full set.
+                    ' Reloading adds the samples to the current list and does not replace it. A
+                    ' sample whose name a sample already holds is skipped; one whose name another
+                    ' script holds is added under a generated unique name.
                     If OpenObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.DreamScript]" Then
                         Dim LoadedListOfDreamScripts As New List(Of DreamScript)
                         LoadedListOfDreamScripts = OpenObject
                         For Each SingleDreamScript In LoadedListOfDreamScripts
                             If Not ModuleManager.ManagerObject.ManagerIsDreamScriptNameUnique(SingleDreamScript.Name, False, "", ModuleManager.ManagerObject.ManagerListOfDreamScripts) Then
+                                If ModuleManager.ManagerObject.ManagerGetDreamScriptFromListOfDreamScripts(SingleDreamScript.Name, False).IsASample = True Then Continue For
                                 Dim listOfDreamScriptNames As List(Of String) = ModuleManager.ManagerObject.ManagerGetListOfDreamScriptNames
                                 Dim NewUniqueName As String = ModuleManager.CommonActionsObject.CalculateAndGenerateUniqueName(SingleDreamScript.Name, listOfDreamScriptNames, False)
                                 SingleDreamScript.Name = NewUniqueName

@@ -787,8 +787,8 @@ Public Class FormListOfScheduleItems
             ' The sample list is always read from this fixed path; no file dialog is shown.
             Dim SampleItemFilePath As String = ManagerObject.ManagerPathToSampleScheduleItemList
             If MessageBox.Show("Are you sure you wish to reload the samples?", "Samples", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                ' Samples are appended, not replaced. A sample whose name is already in the list
-                ' stays, and the reloaded copy gets a unique name.
+                ' Samples are appended, not replaced. A sample whose name a sample already holds
+                ' is skipped; one whose name another item holds gets a unique name.
                 Dim SampleItem As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(SampleItemFilePath)
 
                 If SampleItem IsNot Nothing Then
@@ -804,6 +804,7 @@ Public Class FormListOfScheduleItems
 
                             'Check for duplicate name. If duplicate, give a new name
                             If ManagerObject.ManagerIsScheduleItemNameUnique(ScheduleItemObject.Name, ManagerObject.ManagerListOfScheduleItems, False, "") = False Then
+                                If ManagerObject.GetScheduleItemObjectFromScheduleItemObjectListViaName(ScheduleItemObject.Name, ManagerObject.ManagerListOfScheduleItems, False).IsASample = True Then Continue For
                                 ' As in the open handler, names are fetched per duplicate so
                                 ' earlier items from this file count toward uniqueness.
                                 Dim ManagerListOfScheduleItemNames As List(Of String) = ManagerObject.ManagerGetListOfScheduleItemNames()

@@ -451,6 +451,7 @@ Public Class FormListOfScheduleListItems
                         list = DirectCast(rawobject, List(Of ScheduleListItem))
                         For Each item In list
                             If Not ModuleManager.ManagerObject.ManagerIsScheduleListItemNameUnique(item.Name, False, "") Then
+                                If ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(item.Name, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, False).IsASample = True Then Continue For
                                 'get list of current items
                                 Dim liststring As List(Of String) = ModuleManager.ManagerObject.ManagerGetListOfScheduleListItemNames()
                                 'calculated and generate unique name

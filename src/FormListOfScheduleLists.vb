@@ -602,10 +602,11 @@ Public Class FormListOfScheduleLists
 
                         'Loop over the list to deserialise and check name uniqueness as appropriate
                         For Each scheduleListItem As ScheduleList In ListOfScheduleListsToDeserialise
-                            ' Existing entries are kept. A reloaded sample whose name is already
-                            ' taken is added under a generated name rather than replacing the
-                            ' existing entry, so each reload adds another set.
+                            ' Existing entries are kept. A reloaded sample whose name a sample
+                            ' already holds is skipped; one whose name another list holds is added
+                            ' under a generated name rather than replacing the existing entry.
                             If ModuleManager.ManagerObject.ManagerIsScheduleListNameUnique(scheduleListItem.Name, False, "") = False Then
+                                If ModuleManager.ManagerObject.ManagerGetScheduleListFromListOfScheduleLists(scheduleListItem.Name, False).IsASample = True Then Continue For
                                 Dim ScheduleListListOfUniqueNames As List(Of String) = ModuleManager.ManagerObject.ManagerGetListOfScheduleListNames()
                                 Dim uniqueScheduleListName As String = ModuleManager.CommonActionsObject.CalculateAndGenerateUniqueName(scheduleListItem.Name, ScheduleListListOfUniqueNames, False)
                                 scheduleListItem.Name = uniqueScheduleListName

@@ -511,8 +511,8 @@ Public Class FormListOfSchedules
     Private Sub ButtonReloadSamples_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReloadSamples.Click
         Try
             ' Samples are read from a fixed path through the same path as opening a list. Existing
-            ' samples are not replaced: each name clash gets a new unique name, so every reload
-            ' adds another copy.
+            ' samples are not replaced: a sample whose name a sample already holds is skipped, and
+            ' a clash with another schedule gets a new unique name.
             Dim tempFile As String = ManagerObject.ManagerPathToSampleScheduleList
             If MessageBox.Show("Are you sure you wish to reload the samples?", "Samples", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Dim tempList As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(tempFile)
@@ -522,6 +522,7 @@ Public Class FormListOfSchedules
                         TempScheduleList = DirectCast(tempList, List(Of Schedule))
                         For Each so As Schedule In TempScheduleList
                             If Not ManagerObject.ManagerIsScheduleNameUnique(so.Name, ManagerObject.ManagerListOfSchedules, "") Then
+                                If ManagerObject.GetScheduleObjectFromScheduleObjectListViaName(so.Name, ManagerObject.ManagerListOfSchedules, False).IsASample = True Then Continue For
                                 Dim NameList As List(Of String) = ManagerObject.ManagerGetListOfScheduleNames()
                                 Dim Newname As String = CommonActionsObject.CalculateAndGenerateUniqueName(so.Name, NameList, False)
                                 so.Name = Newname

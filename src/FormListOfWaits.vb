@@ -590,6 +590,7 @@ Public Class FormListOfWaits
 
                             'recheck the name and then rename if needed'
                             If ManagerObject.ManagerIsWaitNameUnique(item.Name, False, "") = False Then
+                                If ManagerObject.ManagerGetWaitFromListOfWaits(item.Name, False).IsASample = True Then Continue For
                                 Dim ListOfObjectNames As List(Of String) = ManagerObject.ManagerGetListOfWaitNames
                                 Dim ValidName As String = CommonActionsObject.CalculateAndGenerateUniqueName(item.Name, ListOfObjectNames, False)
                                 item.Name = ValidName
