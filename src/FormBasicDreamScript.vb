@@ -236,6 +236,7 @@ Public Class FormBasicDreamScript
             TextBoxBasicDreamScriptName.Text = DreamScript.Name
             ' The author combo box is a DropDownList, so setting Text only selects a value already
             ' in Items. The loaded author's name is added first for that reason.
+            ComboBoxBasicDreamScriptAuthor.Items.Clear()
             ComboBoxBasicDreamScriptAuthor.Items.Add(DreamScript.Author.Name)
             ComboBoxBasicDreamScriptAuthor.Text = DreamScript.Author.Name
             TextBoxBasicDreamScriptCategory.Text = DreamScript.Category

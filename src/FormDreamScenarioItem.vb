@@ -396,6 +396,7 @@ Public Class FormDreamScenarioItem
             TextBoxName.Text = DreamScenarioItemObject.Name
 
             'Author
+            ComboBoxAuthor.Items.Clear()
             ComboBoxAuthor.Items.Add(DreamScenarioItemObject.Author.Name)
             ' The author combo is a DropDownList, where setting Text only selects an entry already
             ' in the list, so the name is added first to make it selectable.

@@ -88,6 +88,7 @@ Public Class FormScheduleList
             ComboBoxVersion.Text = ScheduleList.Version.ToString()
             ScheduleListObjectScheduleListItemList.AddRange(ScheduleList.ItemList)
 
+            ComboBoxScheduleListAuthor.Items.Clear()
             ComboBoxScheduleListAuthor.Items.Add(ScheduleList.Author.Name)
             ComboBoxScheduleListAuthor.Text = ScheduleList.Author.Name
             TextBoxScheduleListName.Text = ScheduleList.Name

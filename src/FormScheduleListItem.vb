@@ -176,6 +176,7 @@ Public Class FormScheduleListItem
 
             ' In edit mode the author captured at load is written back regardless, so the box
             ' needs only this one name to show it.
+            ComboBoxScheduleListItemAuthor.Items.Clear()
             ComboBoxScheduleListItemAuthor.Items.Add(ScheduleListItem.Author.Name)
             ComboBoxScheduleListItemAuthor.Text = ScheduleListItem.Author.Name
 
