@@ -107,6 +107,7 @@ Public Class FormBasicDreamScript
             _IsBasicDreamScript = True
             _IsDreamScriptASample = False
             _SourceForm = SourceForm
+            _DreamScript = New DreamScript
 
             PopulateDefaultValues()
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxBasicDreamScriptAuthor, "")

@@ -45,7 +45,9 @@ Public Class FormSchedule
             _IsBeingEdited = False
             _IsASample = False
             _SourceForm = SourceForm
+            _Schedule = New Schedule
             Me.ScheduleObjectScheduleItemList = New List(Of ScheduleItem)
+            Me.LoadAllScheduleItemsToListView(Me.ListViewListOfScheduleItems, Me.ScheduleObjectScheduleItemList)
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxAuthor, "")
             SetAllControlValidation(False)
             PopulateDefaultValues()

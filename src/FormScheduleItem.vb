@@ -201,6 +201,8 @@ Public Class FormScheduleItem
             _IsASample = False
             _SourceForm = SourceForm
             _ScheduleItemIsANewScheduleItemCreatedForASchedule = ScheduleItemIsANewScheduleItemCreatedForASchedule
+            _ScheduleItemIsOpenedForEditingSchedule = False
+            _ScheduleItem = New ScheduleItem
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxAuthor, "")
             SetAllControlValidation(False)
             ' A name is generated only for an entry being added to an open schedule. Name

@@ -58,6 +58,8 @@ Public Class FormWait
 
             _SourceForm = SourceForm
             _IsWaitASample = False
+            _IsWaitBeingEdited = False
+            _Wait = New Wait
 
             ManagerObject.ManagerLoadAuthorsToComboBox(ComboBoxAuthor, "")
             Me.Show()
