@@ -433,6 +433,8 @@ Public Class FormBasicDreamScript
 
                 'finally, always update the Listview
                 FormListOfDreamScripts.LoadAllDreamScriptsToListView(FormListOfDreamScripts.ListViewListOfDreamScripts)
+                'cancel any pending speech
+                BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakAsyncCancelAll()
                 Me.Close()
 
             End If
