@@ -707,9 +707,9 @@ Public Class FormScheduleListItem
 
             Else
                 ' Inside a schedule the name is compared with that schedule's items, with the
-                ' pre-edit name allowed. Only uniqueness is checked in this branch.
+                ' pre-edit name allowed. Uniqueness and a non-empty name are checked in this branch.
                 If _BooleanScheduleListItemIsOpenedForEditingScheduleList Or _BooleanScheduleListItemIsANewScheduleListItemCreatedForAScheduleList Then
-                    If Not ManagerObject.ManagerIsScheduleListItemNameUnique(TextBoxScheduleListItemName.Text, _StringScheduleListItemNameBeforeEdit, FormScheduleList.ScheduleListObjectScheduleListItemList) Then
+                    If Not ManagerObject.ManagerIsScheduleListItemNameUnique(TextBoxScheduleListItemName.Text, _StringScheduleListItemNameBeforeEdit, FormScheduleList.ScheduleListObjectScheduleListItemList) Or TextBoxScheduleListItemName.Text = "" Then
                         e.Cancel = True
                         ToolTipScheduleListItem.Hide(TextBoxScheduleListItemName)
                         ToolTipScheduleListItem.Show("Please enter a unique name for the ScheduleList Item", TextBoxScheduleListItemName, 1000)
