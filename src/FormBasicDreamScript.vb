@@ -17,6 +17,7 @@ Public Class FormBasicDreamScript
 
     'decalre the synthesizer object to be used
     Private WithEvents BasicDreamScriptSpeechSpeechSynthesizerObject As New SpeechSynthesizer
+    Private CurrentPlayTextPrompt As Prompt
 
 
     Private Sub FormDreamScript_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -47,10 +48,12 @@ Public Class FormBasicDreamScript
 
     ''' <summary>
     ''' Resets the caption that ButtonPlayText_Click uses as its play/stop state. Speech that is
-    ''' cancelled also ends here, so the caption returns to "Play Text" either way.
+    ''' cancelled also ends here, so the caption returns to "Play Text" either way. Only the prompt
+    ''' started last counts; a late completion of an earlier, stopped one is ignored.
     ''' </summary>
     Private Sub SpeachComplete(sender As Object, e As SpeakCompletedEventArgs)
         Try
+            If e.Prompt IsNot CurrentPlayTextPrompt Then Exit Sub
             ButtonPlayText.Text = "Play Text"
 
         Catch ex As Exception
@@ -351,9 +354,9 @@ Public Class FormBasicDreamScript
                 If Me.CheckBoxUseSSML.Checked = True Then
                     ' The text is wrapped in the SSML header and footer, so it must be a body
                     ' fragment that is valid inside them.
-                    BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxBasicDreamScriptText.Text & ManagerObject.ManagerReturnSSMLFooter())
+                    CurrentPlayTextPrompt = BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxBasicDreamScriptText.Text & ManagerObject.ManagerReturnSSMLFooter())
                 Else
-                    BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxBasicDreamScriptText.Text)
+                    CurrentPlayTextPrompt = BasicDreamScriptSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxBasicDreamScriptText.Text)
 
                 End If
 

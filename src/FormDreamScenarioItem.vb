@@ -63,6 +63,7 @@ Public Class FormDreamScenarioItem
     '   PURPOSE:    speech synthesizer object
     '-----------------------------------------------------------------------------------------------------------------------------------------------------
     Private WithEvents DreamScenarioItemSpeechSpeechSynthesizerObject As New Speech.Synthesis.SpeechSynthesizer
+    Private CurrentPlayTextPrompt As Speech.Synthesis.Prompt
 
 #End Region
 
@@ -102,12 +103,14 @@ Public Class FormDreamScenarioItem
 
     ''' <summary>
     ''' SpeakCompleted is raised both when speech ends normally and when it is cancelled. This
-    ''' resets the caption in both cases so the next click starts playback again.
+    ''' resets the caption in both cases so the next click starts playback again. Only the prompt
+    ''' started last counts; a late completion of an earlier, stopped one is ignored.
     ''' </summary>
     Private Sub SpeachComplete(ByVal sender As Object, ByVal e As System.Speech.Synthesis.SpeakCompletedEventArgs)
 
         Try
 
+            If e.Prompt IsNot CurrentPlayTextPrompt Then Exit Sub
             ButtonPlayText.Text = "Play Text"
 
         Catch ex As Exception
@@ -559,12 +562,12 @@ Public Class FormDreamScenarioItem
                     ' Description and value are joined with nothing between them and wrapped in
                     ' the manager's SSML header and footer. When the box is ticked, together they
                     ' must form valid SSML body content.
-                    DreamScenarioItemSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxDescription.Text & TextBoxValue.Text & ManagerObject.ManagerReturnSSMLFooter())
+                    CurrentPlayTextPrompt = DreamScenarioItemSpeechSpeechSynthesizerObject.SpeakSsmlAsync(ManagerObject.ManagerReturnSSMLHeader() & TextBoxDescription.Text & TextBoxValue.Text & ManagerObject.ManagerReturnSSMLFooter())
                 Else
                     ' The two texts are joined with no separator, so a description that does not
                     ' end in a space or punctuation runs straight into the first word of the
                     ' value.
-                    DreamScenarioItemSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxDescription.Text & TextBoxValue.Text)
+                    CurrentPlayTextPrompt = DreamScenarioItemSpeechSpeechSynthesizerObject.SpeakAsync(TextBoxDescription.Text & TextBoxValue.Text)
                 End If
             ElseIf ButtonPlayText.Text = "Stop Play Text" Then
                 ButtonPlayText.Text = "Play Text"
