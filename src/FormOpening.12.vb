@@ -296,10 +296,10 @@ Partial Public Class FormOpening
             Do
 
                 ' This check runs before the cancellation check. When the stop flag is set,
-                ' StopScheduleList runs and the method leaves without setting e.Cancel.
-                ' RunWorkerCompleted then sees the flag and does nothing.
+                ' StopScheduleList runs on the UI thread and the method leaves without setting
+                ' e.Cancel. RunWorkerCompleted then sees the flag and does nothing.
                 If _ScheduleListStopScheduleListNow = True Then
-                    StopScheduleList()
+                    Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf StopScheduleList))
                     Exit Sub
                 End If
 
