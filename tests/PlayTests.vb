@@ -122,7 +122,8 @@ Public Class PlayTests
         Assert.Equal(1, CType(Playing(1), ScheduleListPlayingItem).PlayCount)
         Assert.True(CType(Playing(2), ScheduleListPlayingItem).HasStartedToPlay)
         Assert.False(CType(Playing(2), ScheduleListPlayingItem).Enabled)
-        Assert.Equal(System.Speech.Synthesis.SynthesizerState.Ready, CType(Playing(2), ScheduleListPlayingItem).SpeechSynthesizerObject.State)
+        ' Cancelling ends the prompt on the synthesizer's own thread, a moment after the list has ended.
+        Assert.True(RunUntil(Function() CType(Playing(2), ScheduleListPlayingItem).SpeechSynthesizerObject.State = System.Speech.Synthesis.SynthesizerState.Ready, 5))
         Window.Hide()
     End Sub
 
