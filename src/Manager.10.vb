@@ -247,8 +247,7 @@ Partial Public Class Manager
             ' FindIndex returns the first match, or -1 when no name matches. Equals is a
             ' case-sensitive ordinal compare, and an entry whose Name is Nothing makes the lambda
             ' throw.
-            Dim temp As Integer = ListOfScheduleItemObjects.FindIndex(Function(voiceCommandSeed) voiceCommandSeed.Name.Equals(ScheduleItemObjectName))
-            Return temp
+            Return ListOfScheduleItemObjects.FindIndex(Function(ScheduleItemObject) ScheduleItemObject.Name.Equals(ScheduleItemObjectName))
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -370,8 +369,7 @@ Partial Public Class Manager
 
     Public Function GetIndexOfScheduleObjectInScheduleObjectList(ScheduleObjectName As String, ListOfScheduleObjects As List(Of Schedule)) As Integer
         Try
-            Dim temp As Integer = ListOfScheduleObjects.FindIndex(Function(voiceCommandSeed) voiceCommandSeed.Name.Equals(ScheduleObjectName))
-            Return temp
+            Return ListOfScheduleObjects.FindIndex(Function(ScheduleObject) ScheduleObject.Name.Equals(ScheduleObjectName))
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
