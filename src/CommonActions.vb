@@ -375,13 +375,11 @@ NameAlreadyExistsContinue:
     Sub LoadListToListView(Of T)(ByVal ListView As ListView, ByVal ListToLoad As List(Of T), ByVal PropertiesToAdd() As String, ByVal PropertyDelimiter As String)
 
         Try
-            Dim props = GetType(T).GetProperties()
             Dim lvt As ListViewItem
-            lvt = New ListViewItem
             ListView.Items.Clear()
             ListView.BeginUpdate()
             Try
-            For Each Currentt As T In ListToLoad
+            For Each CurrentItem As T In ListToLoad
                 lvt = New ListViewItem
                 For i = 0 To PropertiesToAdd.Count - 1
                     Dim StringArray() As String
@@ -392,15 +390,15 @@ NameAlreadyExistsContinue:
                     StringArray = Split(PropertiesToAdd(i), PropertyDelimiter)
                     If i = 0 Then
                         If StringArray.Count = 1 Then
-                            lvt.Text = GetPropertyValue(Currentt, StringArray(0)).ToString
+                            lvt.Text = GetPropertyValue(CurrentItem, StringArray(0)).ToString
                         Else
-                            lvt.Text = GetSpecificPropertyValue(Currentt, StringArray(0)).ToString
+                            lvt.Text = GetSpecificPropertyValue(CurrentItem, StringArray(0)).ToString
                         End If
                     Else
                         If StringArray.Count = 1 Then
-                            lvt.SubItems.Add(GetPropertyValue(Currentt, StringArray(0)).ToString)
+                            lvt.SubItems.Add(GetPropertyValue(CurrentItem, StringArray(0)).ToString)
                         Else
-                            lvt.SubItems.Add(GetSpecificPropertyValue(Currentt, StringArray(0)).ToString)
+                            lvt.SubItems.Add(GetSpecificPropertyValue(CurrentItem, StringArray(0)).ToString)
                         End If
                     End If
                 Next
