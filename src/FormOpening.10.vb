@@ -294,7 +294,7 @@ Partial Public Class FormOpening
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub ToolStripMenuTestSpeech_Click(sender As Object, e As EventArgs) Handles ToolStripMenuTestSpeech.Click
         Try
             FormTestSpeech.Show()
         Catch ex As Exception

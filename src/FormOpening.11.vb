@@ -201,7 +201,7 @@ Partial Public Class FormOpening
 
 #Region "Schedule Sub Menu Methods"
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
+    Private Sub ToolStripMenuOpenSchedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuOpenSchedule.Click
 
         Try
             Dim Choice As DialogResult = MessageBox.Show("Do you wish to open a Schedule from the current list of Schedules?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -280,7 +280,7 @@ Partial Public Class FormOpening
 
 #Region "Schedule Item Sub Menu Methods"
 
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub ToolStripMenuBasicScheduleItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuBasicScheduleItem.Click
         Try
             FormScheduleItem.NewScheduleItem(False, "")
         Catch ex As Exception
@@ -288,7 +288,7 @@ Partial Public Class FormOpening
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
+    Private Sub ToolStripMenuOpenScheduleItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuOpenScheduleItem.Click
 
         Try
             Dim Choice As DialogResult = MessageBox.Show("Do you wish to open a Schedule Item from the current list of Schedule Items?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -368,7 +368,7 @@ Partial Public Class FormOpening
 
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
+    Private Sub ToolStripMenuPlaySchedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuPlaySchedule.Click
         Try
             FormListOfSchedules.LoadListForPlaying()
         Catch ex As Exception

@@ -137,7 +137,7 @@ Partial Public Class FormOpening
     ''' Opens the resource sound list for managing, whereas the ResourceSound item below opens it
     ''' for building a package.
     ''' </summary>
-    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
+    Private Sub ToolStripMenuManageResourceSounds_Click(sender As Object, e As EventArgs) Handles ToolStripMenuManageResourceSounds.Click
         Try
 
             FormListOfResourceSounds.LoadListForManaging()

@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Partial Public Class FormOpening
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem13.Click
+    Private Sub ToolStripMenuOpenCountTechnique_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuOpenCountTechnique.Click
         Try
             Dim MessageBoxResult As DialogResult
 
@@ -129,7 +129,7 @@ Partial Public Class FormOpening
         Return True
     End Function
 
-    Private Sub ToolStripMenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem15.Click
+    Private Sub ToolStripMenuPackageCountTechnique_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuPackageCountTechnique.Click
         Try
             FormListOfCountTechniques.LoadListForCreatingPackage()
         Catch ex As Exception

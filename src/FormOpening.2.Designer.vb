@@ -5,7 +5,7 @@ Partial Class FormOpening
     Friend WithEvents MenuStripFormOpening As System.Windows.Forms.MenuStrip
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpen As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparatorBeforeExit As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuNew As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuBasic As System.Windows.Forms.ToolStripMenuItem
@@ -35,7 +35,7 @@ Partial Class FormOpening
     Friend WithEvents ToolStripNextPlayTime As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents TextBoxBasicDreamScriptCategory As System.Windows.Forms.TextBox
     Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparatorAfterNew As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolStripMenuAction As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuActionPlay As System.Windows.Forms.ToolStripMenuItem
@@ -50,6 +50,6 @@ Partial Class FormOpening
     Friend WithEvents TimerStartDateTime As Timer
     Friend WithEvents OptionsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuTestSpeech As ToolStripMenuItem
     Friend WithEvents Label1 As Label
 End Class

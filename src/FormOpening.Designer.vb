@@ -16,15 +16,15 @@ Partial Class FormOpening
         Me.ToolStripMenuBasic = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuBasicAuthor = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuBasicDreamScript = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuBasicSchedule = New System.Windows.Forms.ToolStripMenuItem()
         Me.BlankToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WBTBTechniqueToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CATTechniqueToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuBasicScheduleItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemScheduleList = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuScheduleListItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuBasicSound = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuBasicTechnique = New System.Windows.Forms.ToolStripMenuItem()
         Me.CountToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuWait = New System.Windows.Forms.ToolStripMenuItem()
         Me.PackageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -36,29 +36,29 @@ Partial Class FormOpening
         Me.ScheduleListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScheduleListItemToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SoundToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem14 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem15 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuPackageTechnique = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuPackageCountTechnique = New System.Windows.Forms.ToolStripMenuItem()
         Me.WaitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparatorAfterNew = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuOpen = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenBasic = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenAuthor = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenDreamScript = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem9 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenSchedule = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenScheduleItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenScheduleList = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenScheduleListItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenSound = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem13 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenTechnique = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenCountTechnique = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenWait = New System.Windows.Forms.ToolStripMenuItem()
         Me.PackageToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuPlay = New System.Windows.Forms.ToolStripMenuItem()
         Me.DreamScriptToolStripMenuPlayDreamScript = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuPlaySchedule = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScheduleListToolStripMenuPlayScheduleList = New System.Windows.Forms.ToolStripMenuItem()
         Me.CountTechniqueToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparatorBeforeExit = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuAction = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuActionPlay = New System.Windows.Forms.ToolStripMenuItem()
@@ -73,8 +73,8 @@ Partial Class FormOpening
         Me.SoundsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WaitsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem11 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuTestSpeech = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuManageResourceSounds = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -197,7 +197,7 @@ Partial Class FormOpening
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuNew, Me.ToolStripMenuItem5, Me.ToolStripMenuOpen, Me.ToolStripMenuPlay, Me.ToolStripMenuItem2, Me.ToolStripMenuExit})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuNew, Me.ToolStripSeparatorAfterNew, Me.ToolStripMenuOpen, Me.ToolStripMenuPlay, Me.ToolStripSeparatorBeforeExit, Me.ToolStripMenuExit})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
         Me.FileToolStripMenuItem.Text = "&File"
@@ -211,7 +211,7 @@ Partial Class FormOpening
         '
         'ToolStripMenuBasic
         '
-        Me.ToolStripMenuBasic.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuBasicAuthor, Me.ToolStripMenuBasicDreamScript, Me.ToolStripMenuItem7, Me.ToolStripMenuItem8, Me.ToolStripMenuItemScheduleList, Me.ToolStripMenuScheduleListItem, Me.ToolStripMenuBasicSound, Me.ToolStripMenuItem4, Me.ToolStripMenuWait})
+        Me.ToolStripMenuBasic.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuBasicAuthor, Me.ToolStripMenuBasicDreamScript, Me.ToolStripMenuBasicSchedule, Me.ToolStripMenuBasicScheduleItem, Me.ToolStripMenuItemScheduleList, Me.ToolStripMenuScheduleListItem, Me.ToolStripMenuBasicSound, Me.ToolStripMenuBasicTechnique, Me.ToolStripMenuWait})
         Me.ToolStripMenuBasic.Name = "ToolStripMenuBasic"
         Me.ToolStripMenuBasic.Size = New System.Drawing.Size(152, 22)
         Me.ToolStripMenuBasic.Text = "Basic"
@@ -228,12 +228,12 @@ Partial Class FormOpening
         Me.ToolStripMenuBasicDreamScript.Size = New System.Drawing.Size(167, 22)
         Me.ToolStripMenuBasicDreamScript.Text = "DreamScript"
         '
-        'ToolStripMenuItem7
+        'ToolStripMenuBasicSchedule
         '
-        Me.ToolStripMenuItem7.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BlankToolStripMenuItem, Me.WBTBTechniqueToolStripMenuItem, Me.CATTechniqueToolStripMenuItem})
-        Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
-        Me.ToolStripMenuItem7.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem7.Text = "Schedule"
+        Me.ToolStripMenuBasicSchedule.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BlankToolStripMenuItem, Me.WBTBTechniqueToolStripMenuItem, Me.CATTechniqueToolStripMenuItem})
+        Me.ToolStripMenuBasicSchedule.Name = "ToolStripMenuBasicSchedule"
+        Me.ToolStripMenuBasicSchedule.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuBasicSchedule.Text = "Schedule"
         '
         'BlankToolStripMenuItem
         '
@@ -253,11 +253,11 @@ Partial Class FormOpening
         Me.CATTechniqueToolStripMenuItem.Size = New System.Drawing.Size(165, 22)
         Me.CATTechniqueToolStripMenuItem.Text = "CAT Technique"
         '
-        'ToolStripMenuItem8
+        'ToolStripMenuBasicScheduleItem
         '
-        Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
-        Me.ToolStripMenuItem8.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem8.Text = "Schedule Item"
+        Me.ToolStripMenuBasicScheduleItem.Name = "ToolStripMenuBasicScheduleItem"
+        Me.ToolStripMenuBasicScheduleItem.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuBasicScheduleItem.Text = "Schedule Item"
         '
         'ToolStripMenuItemScheduleList
         '
@@ -277,12 +277,12 @@ Partial Class FormOpening
         Me.ToolStripMenuBasicSound.Size = New System.Drawing.Size(167, 22)
         Me.ToolStripMenuBasicSound.Text = "Sound"
         '
-        'ToolStripMenuItem4
+        'ToolStripMenuBasicTechnique
         '
-        Me.ToolStripMenuItem4.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CountToolStripMenuItem})
-        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
-        Me.ToolStripMenuItem4.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem4.Text = "Technique"
+        Me.ToolStripMenuBasicTechnique.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CountToolStripMenuItem})
+        Me.ToolStripMenuBasicTechnique.Name = "ToolStripMenuBasicTechnique"
+        Me.ToolStripMenuBasicTechnique.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuBasicTechnique.Text = "Technique"
         '
         'CountToolStripMenuItem
         '
@@ -298,7 +298,7 @@ Partial Class FormOpening
         '
         'PackageToolStripMenuItem
         '
-        Me.PackageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AuthorToolStripMenuItem, Me.DreamScriptToolStripMenuItem, Me.ResourceSoundToolStripMenuItem, Me.ScheduleToolStripMenuItem, Me.ScheduleItemToolStripMenuItem, Me.ScheduleListToolStripMenuItem, Me.ScheduleListItemToolStripMenuItem, Me.SoundToolStripMenuItem, Me.ToolStripMenuItem14, Me.WaitToolStripMenuItem})
+        Me.PackageToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AuthorToolStripMenuItem, Me.DreamScriptToolStripMenuItem, Me.ResourceSoundToolStripMenuItem, Me.ScheduleToolStripMenuItem, Me.ScheduleItemToolStripMenuItem, Me.ScheduleListToolStripMenuItem, Me.ScheduleListItemToolStripMenuItem, Me.SoundToolStripMenuItem, Me.ToolStripMenuPackageTechnique, Me.WaitToolStripMenuItem})
         Me.PackageToolStripMenuItem.Name = "PackageToolStripMenuItem"
         Me.PackageToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.PackageToolStripMenuItem.Text = "Package"
@@ -351,18 +351,18 @@ Partial Class FormOpening
         Me.SoundToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
         Me.SoundToolStripMenuItem.Text = "Sound"
         '
-        'ToolStripMenuItem14
+        'ToolStripMenuPackageTechnique
         '
-        Me.ToolStripMenuItem14.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem15})
-        Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
-        Me.ToolStripMenuItem14.Size = New System.Drawing.Size(172, 22)
-        Me.ToolStripMenuItem14.Text = "Technique"
+        Me.ToolStripMenuPackageTechnique.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuPackageCountTechnique})
+        Me.ToolStripMenuPackageTechnique.Name = "ToolStripMenuPackageTechnique"
+        Me.ToolStripMenuPackageTechnique.Size = New System.Drawing.Size(172, 22)
+        Me.ToolStripMenuPackageTechnique.Text = "Technique"
         '
-        'ToolStripMenuItem15
+        'ToolStripMenuPackageCountTechnique
         '
-        Me.ToolStripMenuItem15.Name = "ToolStripMenuItem15"
-        Me.ToolStripMenuItem15.Size = New System.Drawing.Size(107, 22)
-        Me.ToolStripMenuItem15.Text = "Count"
+        Me.ToolStripMenuPackageCountTechnique.Name = "ToolStripMenuPackageCountTechnique"
+        Me.ToolStripMenuPackageCountTechnique.Size = New System.Drawing.Size(107, 22)
+        Me.ToolStripMenuPackageCountTechnique.Text = "Count"
         '
         'WaitToolStripMenuItem
         '
@@ -370,24 +370,24 @@ Partial Class FormOpening
         Me.WaitToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
         Me.WaitToolStripMenuItem.Text = "Wait"
         '
-        'ToolStripMenuItem5
+        'ToolStripSeparatorAfterNew
         '
-        Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
-        Me.ToolStripMenuItem5.Size = New System.Drawing.Size(149, 6)
+        Me.ToolStripSeparatorAfterNew.Name = "ToolStripSeparatorAfterNew"
+        Me.ToolStripSeparatorAfterNew.Size = New System.Drawing.Size(149, 6)
         '
         'ToolStripMenuOpen
         '
-        Me.ToolStripMenuOpen.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem3, Me.PackageToolStripMenuItem1})
+        Me.ToolStripMenuOpen.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenBasic, Me.PackageToolStripMenuItem1})
         Me.ToolStripMenuOpen.Name = "ToolStripMenuOpen"
         Me.ToolStripMenuOpen.Size = New System.Drawing.Size(152, 22)
         Me.ToolStripMenuOpen.Text = "Open"
         '
-        'ToolStripMenuItem3
+        'ToolStripMenuOpenBasic
         '
-        Me.ToolStripMenuItem3.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenAuthor, Me.ToolStripMenuOpenDreamScript, Me.ToolStripMenuItem6, Me.ToolStripMenuItem9, Me.ToolStripMenuOpenScheduleList, Me.ToolStripMenuOpenScheduleListItem, Me.ToolStripMenuOpenSound, Me.ToolStripMenuItem12, Me.ToolStripMenuOpenWait})
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(118, 22)
-        Me.ToolStripMenuItem3.Text = "Basic"
+        Me.ToolStripMenuOpenBasic.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenAuthor, Me.ToolStripMenuOpenDreamScript, Me.ToolStripMenuOpenSchedule, Me.ToolStripMenuOpenScheduleItem, Me.ToolStripMenuOpenScheduleList, Me.ToolStripMenuOpenScheduleListItem, Me.ToolStripMenuOpenSound, Me.ToolStripMenuOpenTechnique, Me.ToolStripMenuOpenWait})
+        Me.ToolStripMenuOpenBasic.Name = "ToolStripMenuOpenBasic"
+        Me.ToolStripMenuOpenBasic.Size = New System.Drawing.Size(118, 22)
+        Me.ToolStripMenuOpenBasic.Text = "Basic"
         '
         'ToolStripMenuOpenAuthor
         '
@@ -401,17 +401,17 @@ Partial Class FormOpening
         Me.ToolStripMenuOpenDreamScript.Size = New System.Drawing.Size(167, 22)
         Me.ToolStripMenuOpenDreamScript.Text = "&DreamScript"
         '
-        'ToolStripMenuItem6
+        'ToolStripMenuOpenSchedule
         '
-        Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
-        Me.ToolStripMenuItem6.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem6.Text = "Sc&hedule"
+        Me.ToolStripMenuOpenSchedule.Name = "ToolStripMenuOpenSchedule"
+        Me.ToolStripMenuOpenSchedule.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuOpenSchedule.Text = "Sc&hedule"
         '
-        'ToolStripMenuItem9
+        'ToolStripMenuOpenScheduleItem
         '
-        Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
-        Me.ToolStripMenuItem9.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem9.Text = "Schedule Item"
+        Me.ToolStripMenuOpenScheduleItem.Name = "ToolStripMenuOpenScheduleItem"
+        Me.ToolStripMenuOpenScheduleItem.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuOpenScheduleItem.Text = "Schedule Item"
         '
         'ToolStripMenuOpenScheduleList
         '
@@ -431,18 +431,18 @@ Partial Class FormOpening
         Me.ToolStripMenuOpenSound.Size = New System.Drawing.Size(167, 22)
         Me.ToolStripMenuOpenSound.Text = "&Sound"
         '
-        'ToolStripMenuItem12
+        'ToolStripMenuOpenTechnique
         '
-        Me.ToolStripMenuItem12.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem13})
-        Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
-        Me.ToolStripMenuItem12.Size = New System.Drawing.Size(167, 22)
-        Me.ToolStripMenuItem12.Text = "Technique"
+        Me.ToolStripMenuOpenTechnique.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenCountTechnique})
+        Me.ToolStripMenuOpenTechnique.Name = "ToolStripMenuOpenTechnique"
+        Me.ToolStripMenuOpenTechnique.Size = New System.Drawing.Size(167, 22)
+        Me.ToolStripMenuOpenTechnique.Text = "Technique"
         '
-        'ToolStripMenuItem13
+        'ToolStripMenuOpenCountTechnique
         '
-        Me.ToolStripMenuItem13.Name = "ToolStripMenuItem13"
-        Me.ToolStripMenuItem13.Size = New System.Drawing.Size(107, 22)
-        Me.ToolStripMenuItem13.Text = "Count"
+        Me.ToolStripMenuOpenCountTechnique.Name = "ToolStripMenuOpenCountTechnique"
+        Me.ToolStripMenuOpenCountTechnique.Size = New System.Drawing.Size(107, 22)
+        Me.ToolStripMenuOpenCountTechnique.Text = "Count"
         '
         'ToolStripMenuOpenWait
         '
@@ -458,7 +458,7 @@ Partial Class FormOpening
         '
         'ToolStripMenuPlay
         '
-        Me.ToolStripMenuPlay.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DreamScriptToolStripMenuPlayDreamScript, Me.ToolStripMenuItem10, Me.ScheduleListToolStripMenuPlayScheduleList, Me.CountTechniqueToolStripMenuItem})
+        Me.ToolStripMenuPlay.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DreamScriptToolStripMenuPlayDreamScript, Me.ToolStripMenuPlaySchedule, Me.ScheduleListToolStripMenuPlayScheduleList, Me.CountTechniqueToolStripMenuItem})
         Me.ToolStripMenuPlay.Name = "ToolStripMenuPlay"
         Me.ToolStripMenuPlay.Size = New System.Drawing.Size(152, 22)
         Me.ToolStripMenuPlay.Text = "Play"
@@ -469,11 +469,11 @@ Partial Class FormOpening
         Me.DreamScriptToolStripMenuPlayDreamScript.Size = New System.Drawing.Size(166, 22)
         Me.DreamScriptToolStripMenuPlayDreamScript.Text = "&DreamScript"
         '
-        'ToolStripMenuItem10
+        'ToolStripMenuPlaySchedule
         '
-        Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
-        Me.ToolStripMenuItem10.Size = New System.Drawing.Size(166, 22)
-        Me.ToolStripMenuItem10.Text = "Schedule"
+        Me.ToolStripMenuPlaySchedule.Name = "ToolStripMenuPlaySchedule"
+        Me.ToolStripMenuPlaySchedule.Size = New System.Drawing.Size(166, 22)
+        Me.ToolStripMenuPlaySchedule.Text = "Schedule"
         '
         'ScheduleListToolStripMenuPlayScheduleList
         '
@@ -487,10 +487,10 @@ Partial Class FormOpening
         Me.CountTechniqueToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
         Me.CountTechniqueToolStripMenuItem.Text = "Count Technique"
         '
-        'ToolStripMenuItem2
+        'ToolStripSeparatorBeforeExit
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(149, 6)
+        Me.ToolStripSeparatorBeforeExit.Name = "ToolStripSeparatorBeforeExit"
+        Me.ToolStripSeparatorBeforeExit.Size = New System.Drawing.Size(149, 6)
         '
         'ToolStripMenuExit
         '
@@ -576,22 +576,22 @@ Partial Class FormOpening
         '
         'OptionsToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.ToolStripMenuItem11, Me.ToolStripSeparator2, Me.SettingsToolStripMenuItem})
+        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuTestSpeech, Me.ToolStripMenuManageResourceSounds, Me.ToolStripSeparator2, Me.SettingsToolStripMenuItem})
         Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
         Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(61, 20)
         Me.OptionsToolStripMenuItem.Text = "&Options"
         '
-        'ToolStripMenuItem1
+        'ToolStripMenuTestSpeech
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(210, 22)
-        Me.ToolStripMenuItem1.Text = "&Test Speech"
+        Me.ToolStripMenuTestSpeech.Name = "ToolStripMenuTestSpeech"
+        Me.ToolStripMenuTestSpeech.Size = New System.Drawing.Size(210, 22)
+        Me.ToolStripMenuTestSpeech.Text = "&Test Speech"
         '
-        'ToolStripMenuItem11
+        'ToolStripMenuManageResourceSounds
         '
-        Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
-        Me.ToolStripMenuItem11.Size = New System.Drawing.Size(210, 22)
-        Me.ToolStripMenuItem11.Text = "Manage Resource Sounds"
+        Me.ToolStripMenuManageResourceSounds.Name = "ToolStripMenuManageResourceSounds"
+        Me.ToolStripMenuManageResourceSounds.Size = New System.Drawing.Size(210, 22)
+        Me.ToolStripMenuManageResourceSounds.Text = "Manage Resource Sounds"
         '
         'ToolStripSeparator2
         '

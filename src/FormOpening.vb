@@ -45,7 +45,7 @@ Partial Public Class FormOpening
     Friend WithEvents CheckBoxUseSSML As CheckBox
     Friend WithEvents OnlineDatabaseToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents DreamScriptsToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenBasic As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenAuthor As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenDreamScript As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenScheduleList As ToolStripMenuItem
@@ -53,10 +53,10 @@ Partial Public Class FormOpening
     Friend WithEvents ToolStripMenuOpenSound As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenWait As ToolStripMenuItem
     Friend WithEvents GroupBoxSchedule As GroupBox
-    Friend WithEvents ToolStripMenuItem6 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem7 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem8 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem9 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenSchedule As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicSchedule As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicScheduleItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenScheduleItem As ToolStripMenuItem
     ''' <summary>
     ''' This list belongs to the Schedule group, not the ScheduleList group that uses
     ''' ListViewListOfScheduleListItems.
@@ -73,7 +73,7 @@ Partial Public Class FormOpening
     Friend WithEvents Label7 As Label
     Friend WithEvents TextBoxScheduleName As TextBox
     Friend WithEvents Label9 As Label
-    Friend WithEvents ToolStripMenuItem10 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuPlaySchedule As ToolStripMenuItem
     ''' <summary>
     ''' Declared as a Windows Forms Timer in full, like the other timers here.
     ''' </summary>
@@ -94,7 +94,7 @@ Partial Public Class FormOpening
     Friend WithEvents SoundToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents WaitToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PackageToolStripMenuItem1 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem11 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuManageResourceSounds As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents ResourceSoundToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents DreamScriptsToolStripMenuItem1 As ToolStripMenuItem
@@ -108,10 +108,10 @@ Partial Public Class FormOpening
     Friend WithEvents DateTimePickerPlayEndDate As DateTimePicker
     Friend WithEvents RadioButtonContiniousWithEndTime As RadioButton
     Friend WithEvents ButtonPlayNow As Button
-    Friend WithEvents ToolStripMenuItem4 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuBasicTechnique As ToolStripMenuItem
     Friend WithEvents CountToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem12 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem13 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenTechnique As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenCountTechnique As ToolStripMenuItem
     Friend WithEvents GroupBoxCountTechnique As GroupBox
     Friend WithEvents ComboBoxCountTechniqueAuthor As ComboBox
     Friend WithEvents Label2 As Label
@@ -130,8 +130,8 @@ Partial Public Class FormOpening
     Friend WithEvents Label12 As Label
     Friend WithEvents TextBoxCountTechniqueStartCount As TextBox
     Friend WithEvents CountTechniqueToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem14 As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem15 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuPackageTechnique As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuPackageCountTechnique As ToolStripMenuItem
 
     ''' <summary>
     ''' These fields have no initializer, so they start at their type defaults. That is 0 for
