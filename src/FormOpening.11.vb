@@ -186,7 +186,7 @@ Partial Public Class FormOpening
         End Try
     End Sub
 
-    Private Sub DreamScriptsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DreamScriptsToolStripMenuItem.Click
+    Private Sub AuthorsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AuthorsToolStripMenuItem.Click
 
 
         Try

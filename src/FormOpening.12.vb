@@ -112,7 +112,7 @@ Partial Public Class FormOpening
 
     End Sub
 
-    Private Sub PackageToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PackageToolStripMenuItem1.Click
+    Private Sub ToolStripMenuOpenPackage_Click(sender As Object, e As EventArgs) Handles ToolStripMenuOpenPackage.Click
         Try
             ' Cleared so the dialog does not preselect the last chosen file.
             OpenFileDialog.FileName = ""
@@ -185,7 +185,7 @@ Partial Public Class FormOpening
     Private Sub ListViewListOfScheduleItems_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewListOfScheduleItems.SelectedIndexChanged
     End Sub
 
-    Private Sub DreamScriptsToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DreamScriptsToolStripMenuItem1.Click
+    Private Sub DreamScriptsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DreamScriptsToolStripMenuItem.Click
         Try
             ' The web page is chosen by the object type name passed as a string.
             ModuleManager.ManagerObject.DisplayShareObjectWebPage("DreamScript")

@@ -52,7 +52,7 @@ Partial Class FormOpening
         Me.ToolStripMenuOpenTechnique = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenCountTechnique = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuOpenWait = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PackageToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuOpenPackage = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuPlay = New System.Windows.Forms.ToolStripMenuItem()
         Me.DreamScriptToolStripMenuPlayDreamScript = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuPlaySchedule = New System.Windows.Forms.ToolStripMenuItem()
@@ -64,8 +64,8 @@ Partial Class FormOpening
         Me.ToolStripMenuActionPlay = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuPause = New System.Windows.Forms.ToolStripMenuItem()
         Me.OnlineDatabaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AuthorsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DreamScriptsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DreamScriptsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.SchedulesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScheduleItemsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScheduleListsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -377,7 +377,7 @@ Partial Class FormOpening
         '
         'ToolStripMenuOpen
         '
-        Me.ToolStripMenuOpen.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenBasic, Me.PackageToolStripMenuItem1})
+        Me.ToolStripMenuOpen.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuOpenBasic, Me.ToolStripMenuOpenPackage})
         Me.ToolStripMenuOpen.Name = "ToolStripMenuOpen"
         Me.ToolStripMenuOpen.Size = New System.Drawing.Size(152, 22)
         Me.ToolStripMenuOpen.Text = "Open"
@@ -450,11 +450,11 @@ Partial Class FormOpening
         Me.ToolStripMenuOpenWait.Size = New System.Drawing.Size(167, 22)
         Me.ToolStripMenuOpenWait.Text = "&Wait"
         '
-        'PackageToolStripMenuItem1
+        'ToolStripMenuOpenPackage
         '
-        Me.PackageToolStripMenuItem1.Name = "PackageToolStripMenuItem1"
-        Me.PackageToolStripMenuItem1.Size = New System.Drawing.Size(118, 22)
-        Me.PackageToolStripMenuItem1.Text = "Package"
+        Me.ToolStripMenuOpenPackage.Name = "ToolStripMenuOpenPackage"
+        Me.ToolStripMenuOpenPackage.Size = New System.Drawing.Size(118, 22)
+        Me.ToolStripMenuOpenPackage.Text = "Package"
         '
         'ToolStripMenuPlay
         '
@@ -521,22 +521,22 @@ Partial Class FormOpening
         '
         'OnlineDatabaseToolStripMenuItem
         '
-        Me.OnlineDatabaseToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DreamScriptsToolStripMenuItem, Me.DreamScriptsToolStripMenuItem1, Me.SchedulesToolStripMenuItem, Me.ScheduleItemsToolStripMenuItem, Me.ScheduleListsToolStripMenuItem, Me.ScheduleListItemsToolStripMenuItem, Me.SoundsToolStripMenuItem, Me.WaitsToolStripMenuItem})
+        Me.OnlineDatabaseToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AuthorsToolStripMenuItem, Me.DreamScriptsToolStripMenuItem, Me.SchedulesToolStripMenuItem, Me.ScheduleItemsToolStripMenuItem, Me.ScheduleListsToolStripMenuItem, Me.ScheduleListItemsToolStripMenuItem, Me.SoundsToolStripMenuItem, Me.WaitsToolStripMenuItem})
         Me.OnlineDatabaseToolStripMenuItem.Name = "OnlineDatabaseToolStripMenuItem"
         Me.OnlineDatabaseToolStripMenuItem.Size = New System.Drawing.Size(91, 20)
         Me.OnlineDatabaseToolStripMenuItem.Text = "Share Objects"
+        '
+        'AuthorsToolStripMenuItem
+        '
+        Me.AuthorsToolStripMenuItem.Name = "AuthorsToolStripMenuItem"
+        Me.AuthorsToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
+        Me.AuthorsToolStripMenuItem.Text = "Authors"
         '
         'DreamScriptsToolStripMenuItem
         '
         Me.DreamScriptsToolStripMenuItem.Name = "DreamScriptsToolStripMenuItem"
         Me.DreamScriptsToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
-        Me.DreamScriptsToolStripMenuItem.Text = "Authors"
-        '
-        'DreamScriptsToolStripMenuItem1
-        '
-        Me.DreamScriptsToolStripMenuItem1.Name = "DreamScriptsToolStripMenuItem1"
-        Me.DreamScriptsToolStripMenuItem1.Size = New System.Drawing.Size(172, 22)
-        Me.DreamScriptsToolStripMenuItem1.Text = "DreamScripts"
+        Me.DreamScriptsToolStripMenuItem.Text = "DreamScripts"
         '
         'SchedulesToolStripMenuItem
         '

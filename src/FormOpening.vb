@@ -44,7 +44,7 @@ Partial Public Class FormOpening
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents CheckBoxUseSSML As CheckBox
     Friend WithEvents OnlineDatabaseToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DreamScriptsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AuthorsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenBasic As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenAuthor As ToolStripMenuItem
     Friend WithEvents ToolStripMenuOpenDreamScript As ToolStripMenuItem
@@ -93,11 +93,11 @@ Partial Public Class FormOpening
     Friend WithEvents ScheduleListItemToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SoundToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents WaitToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents PackageToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuOpenPackage As ToolStripMenuItem
     Friend WithEvents ToolStripMenuManageResourceSounds As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents ResourceSoundToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DreamScriptsToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents DreamScriptsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SchedulesToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ScheduleItemsToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ScheduleListsToolStripMenuItem As ToolStripMenuItem
