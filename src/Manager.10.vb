@@ -474,7 +474,7 @@ Partial Public Class Manager
         Try
             ' A name that is not in the list gives -1, so the indexer throws and this returns
             ' Nothing. A Name argument of Nothing never matches.
-            Dim i As Integer = ListOfResourceSounds.FindIndex(Function(ob) ob.Name.Equals(Name))
+            Dim i As Integer = ListOfResourceSounds.FindIndex(Function(ResourceSoundObject) ResourceSoundObject.Name.Equals(Name))
             Return ListOfResourceSounds(i)
         Catch ex As Exception
             ModuleManager.CommonActionsObject.ExceptionHandler(ex, True, True)

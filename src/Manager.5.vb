@@ -337,7 +337,7 @@ Partial Public Class Manager
         Try
             'Get the index of the resource sound, in the list of resource sounds
             Dim ResourceSoundListIndex As Integer
-            ResourceSoundListIndex = ListOfResourceSounds.FindIndex(Function(ManagerObjectItem As ResourceSound) ManagerObjectItem.FullFileName = FullFileName)
+            ResourceSoundListIndex = ListOfResourceSounds.FindIndex(Function(ResourceSoundObject As ResourceSound) ResourceSoundObject.FullFileName = FullFileName)
             ListOfResourceSounds.RemoveAt(ResourceSoundListIndex)
             Kill(FullFileName)
         Catch ex As Exception
