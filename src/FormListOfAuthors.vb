@@ -231,8 +231,8 @@ Public Class FormListOfAuthors
                 For Each obj In lse
                     lvi = ListViewListOfAuthors.Items(CInt(obj.ToString))
                     Dim IndexInAuthorList As Integer = ManagerObject.ManagerGetIndexOfAuthorInAuthorList(lvi.Text)
-                    Dim obja As Author = ManagerObject.ManagerGetAuthorFromListOfAuthors(lvi.Text, False)
-                    If obja.IsASample = True AndAlso ManagerObject.ManagerSampleObjectsCannotBeDeleted = True Then
+                    Dim CurrentAuthorObject As Author = ManagerObject.ManagerGetAuthorFromListOfAuthors(lvi.Text, False)
+                    If CurrentAuthorObject.IsASample = True AndAlso ManagerObject.ManagerSampleObjectsCannotBeDeleted = True Then
                         MessageBox.Show("Sample objects cannot be deleted", "Sample", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         ManagerObject.DeleteAuthorObject(lvi.Text, False)
