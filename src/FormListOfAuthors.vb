@@ -349,7 +349,7 @@ Public Class FormListOfAuthors
                 Dim NewObject As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(OpenFileDialog.FileName)
                 If Not NewObject Is Nothing Then
                     If NewObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Author]" Then
-                        Dim NewAuthorList As New List(Of Author)
+                        Dim NewAuthorList As List(Of Author)
                         NewAuthorList = NewObject
 
                         For Each obj As Author In NewAuthorList
@@ -407,7 +407,7 @@ Public Class FormListOfAuthors
                 Dim NewObject As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(FolderPath)
                 If Not NewObject Is Nothing Then
                     If NewObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Author]" Then
-                        Dim NewAuthorList As New List(Of Author)
+                        Dim NewAuthorList As List(Of Author)
                         NewAuthorList = NewObject
 
                         For Each obj As Author In NewAuthorList

@@ -451,7 +451,7 @@ Public Class FormListOfDreamScripts
                     ' DreamScript class or the CanLucidDream namespace makes every saved list fail
                     ' this check and show the invalid-file message.
                     If OpenObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.DreamScript]" Then
-                        Dim LoadedListOfDreamScripts As New List(Of DreamScript)
+                        Dim LoadedListOfDreamScripts As List(Of DreamScript)
                         LoadedListOfDreamScripts = OpenObject
                         For Each SingleDreamScript In LoadedListOfDreamScripts
                             ' The names are read again on each pass after the previous add, so two
@@ -526,7 +526,7 @@ Public Class FormListOfDreamScripts
                     ' sample whose name a sample already holds is skipped; one whose name another
                     ' script holds is added under a generated unique name.
                     If OpenObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.DreamScript]" Then
-                        Dim LoadedListOfDreamScripts As New List(Of DreamScript)
+                        Dim LoadedListOfDreamScripts As List(Of DreamScript)
                         LoadedListOfDreamScripts = OpenObject
                         For Each SingleDreamScript In LoadedListOfDreamScripts
                             If Not ModuleManager.ManagerObject.ManagerIsDreamScriptNameUnique(SingleDreamScript.Name, False, "", ModuleManager.ManagerObject.ManagerListOfDreamScripts) Then

@@ -704,7 +704,7 @@ Public Class FormListOfScheduleItems
                     'Confirm that the object type is right
                     If ObjectToDeserialize.GetType().ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleItem]" Then
 
-                        Dim ManagerListOfScheduleItemsToOpen As New List(Of ScheduleItem)
+                        Dim ManagerListOfScheduleItemsToOpen As List(Of ScheduleItem)
                         ManagerListOfScheduleItemsToOpen = CType(ObjectToDeserialize, List(Of ScheduleItem))
 
                         'Add the list of ScheduleItem items to the ManagerListOfScheduleItems list. Check for duplicate item names
@@ -796,7 +796,7 @@ Public Class FormListOfScheduleItems
                     'Confirm that the object type is right
                     If SampleItem.GetType().ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleItem]" Then
 
-                        Dim ManagerListOfSampleItemstoOpen As New List(Of ScheduleItem)
+                        Dim ManagerListOfSampleItemstoOpen As List(Of ScheduleItem)
                         ManagerListOfSampleItemstoOpen = CType(SampleItem, List(Of ScheduleItem))
 
                         'Add the list of ScheduleItem items to the ManagerListOfScheduleItems list. Check for duplicate item names

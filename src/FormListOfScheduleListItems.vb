@@ -395,7 +395,7 @@ Public Class FormListOfScheduleListItems
                 Dim rawobject As Object = ModuleManager.SerializationClassLibraryObject.DeserializeDESObjectFromFile(OpenFileDialog.FileName)
                 If Not rawobject Is Nothing Then
                     If rawobject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleListItem]" Then
-                        Dim list As New List(Of ScheduleListItem)
+                        Dim list As List(Of ScheduleListItem)
                         list = DirectCast(rawobject, List(Of ScheduleListItem))
                         For Each item In list
                             'Logic to change duplicates and update all objects within
@@ -447,7 +447,7 @@ Public Class FormListOfScheduleListItems
                 Dim rawobject As Object = ModuleManager.SerializationClassLibraryObject.DeserializeDESObjectFromFile(sucessfullocation)
                 If Not rawobject Is Nothing Then
                     If rawobject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleListItem]" Then
-                        Dim list As New List(Of ScheduleListItem)
+                        Dim list As List(Of ScheduleListItem)
                         list = DirectCast(rawobject, List(Of ScheduleListItem))
                         For Each item In list
                             If Not ModuleManager.ManagerObject.ManagerIsScheduleListItemNameUnique(item.Name, False, "") Then

@@ -597,7 +597,7 @@ Public Class FormListOfScheduleLists
                     ' Same full-name type test as the Open List path; renaming the namespace or
                     ' class breaks sample reloading too.
                     If ListToDeserialise.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleList]" Then
-                        Dim ListOfScheduleListsToDeserialise As New List(Of ScheduleList)
+                        Dim ListOfScheduleListsToDeserialise As List(Of ScheduleList)
                         ListOfScheduleListsToDeserialise = ListToDeserialise
 
                         'Loop over the list to deserialise and check name uniqueness as appropriate

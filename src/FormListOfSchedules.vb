@@ -456,7 +456,7 @@ Public Class FormListOfSchedules
                     ' deserialized object is rejected with a message instead of failing the cast.
                     ' Renaming the namespace or the Schedule class changes this string.
                     If DESObjectList.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Schedule]" Then
-                        Dim TempList As New List(Of Schedule)
+                        Dim TempList As List(Of Schedule)
                         TempList = DirectCast(DESObjectList, List(Of Schedule))
                         For Each so As Schedule In TempList
                             ' Names must be unique because every later lookup goes by name. The
@@ -518,7 +518,7 @@ Public Class FormListOfSchedules
                 Dim tempList As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(tempFile)
                 If Not tempList Is Nothing Then
                     If tempList.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Schedule]" Then
-                        Dim TempScheduleList As New List(Of Schedule)
+                        Dim TempScheduleList As List(Of Schedule)
                         TempScheduleList = DirectCast(tempList, List(Of Schedule))
                         For Each so As Schedule In TempScheduleList
                             If Not ManagerObject.ManagerIsScheduleNameUnique(so.Name, ManagerObject.ManagerListOfSchedules, "") Then

@@ -462,7 +462,7 @@ Public Class FormListOfSounds
                 Dim listdeserialized As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(OpenFileDialog.FileName)
                 If Not listdeserialized Is Nothing Then
                     If listdeserialized.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Sound]" Then
-                        Dim importedobjectlist As New List(Of Sound)
+                        Dim importedobjectlist As List(Of Sound)
                         importedobjectlist = CType(listdeserialized, List(Of Sound))
                         For Each singleobject As Sound In importedobjectlist
                             If Not ManagerObject.ManagerIsSoundNameUnique(singleobject.Name, False, "") Then
@@ -512,7 +512,7 @@ Public Class FormListOfSounds
                 Dim listdeserialized As Object = SerializationClassLibraryObject.DeserializeDESObjectFromFile(SamplesFilePath)
                 If listdeserialized IsNot Nothing Then
                     If listdeserialized.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Sound]" Then
-                        Dim importedobjectlist As New List(Of Sound)
+                        Dim importedobjectlist As List(Of Sound)
                         importedobjectlist = CType(listdeserialized, List(Of Sound))
                         For Each singleobject As Sound In importedobjectlist
                             If Not ManagerObject.ManagerIsSoundNameUnique(singleobject.Name, False, "") Then

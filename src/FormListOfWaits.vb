@@ -517,7 +517,7 @@ Public Class FormListOfWaits
 
                     If tempObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Wait]" Then
 
-                        Dim tempList As New List(Of Wait)
+                        Dim tempList As List(Of Wait)
                         tempList = tempObject
 
                         For Each item As Wait In tempList
@@ -583,7 +583,7 @@ Public Class FormListOfWaits
 
                     If tempObject.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Wait]" Then
 
-                        Dim tempList As New List(Of Wait)
+                        Dim tempList As List(Of Wait)
                         tempList = tempObject
 
                         For Each item As Wait In tempList

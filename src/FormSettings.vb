@@ -30,7 +30,7 @@ Public Class FormSettings
     Private Sub FormSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.Text = Application.ProductName & " " & Application.ProductVersion & RegistrationObject.RegistrationMessage
-            Dim VoiceList As New List(Of String)
+            Dim VoiceList As List(Of String)
             VoiceList = CommonActionsObject.ReturnAllSpeechSynthesisVoices
             comboVoice.Items.Clear()
             For index = 0 To VoiceList.Count - 1

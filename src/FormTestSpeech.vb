@@ -13,7 +13,7 @@ Public Class FormTestSpeech
 
             AddHandler TestSpeechSpeechSynthesizerObject.SpeakCompleted, AddressOf SpeachComplete
 
-            Dim Voices As New List(Of String)
+            Dim Voices As List(Of String)
             Voices = CommonActionsObject.ReturnAllSpeechSynthesisVoices()
 
             comboVoice.Items.Clear()

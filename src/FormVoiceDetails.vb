@@ -19,7 +19,7 @@ Public Class FormVoiceDetails
   ''' </summary>
   Public Sub LoadVoiceToComboBox(ByVal Voice As String)
     Try
-      Dim voiceList As New List(Of String)
+      Dim voiceList As List(Of String)
       voiceList = CommonActionsObject.ReturnAllSpeechSynthesisVoices
       comboVoice.Items.Clear()
       For i As Integer = 0 To voiceList.Count - 1

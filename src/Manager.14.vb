@@ -70,7 +70,7 @@ Partial Public Class Manager
 
             ModuleManager.CommonActionsObject.SearchFoldersRecursivelyForFiles(_ManagerFolderPathToSoundsResourceFolder, False, ListOfSoundFiles)
 
-            Dim SoundFileList As New List(Of String)
+            Dim SoundFileList As List(Of String)
             SoundFileList = ModuleManager.CommonActionsObject.GetListOfNamesFromAFileObjectList(ListOfSoundFiles)
 
             For Each SoundFile As FileInfo In ListOfSoundFiles
@@ -89,7 +89,7 @@ Partial Public Class Manager
         Try
             Dim ListOfSoundFiles As New List(Of System.IO.FileInfo)
             ModuleManager.CommonActionsObject.SearchFoldersRecursivelyForFiles(_ManagerFolderPathToSoundsResourceFolder, False, ListOfSoundFiles)
-            Dim SoundFileList As New List(Of String)
+            Dim SoundFileList As List(Of String)
             SoundFileList = ModuleManager.CommonActionsObject.GetListOfNamesFromAFileObjectList(ListOfSoundFiles)
             Dim NewResourceSoundName As String
             NewResourceSoundName = ModuleManager.CommonActionsObject.CalculateAndGenerateUniqueName(ResourceSoundPackageItem.DestinationFileName, SoundFileList, True)

@@ -6,7 +6,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllDreamScriptsToDreamScriptList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -92,7 +92,7 @@ Partial Public Class Manager
         ' 2. Speed
         ' 3. Volume
         Try
-            Dim ListOfAllVoices As New List(Of String)
+            Dim ListOfAllVoices As List(Of String)
             ListOfAllVoices = CommonActionsObject.ReturnAllSpeechSynthesisVoices()
             My.Settings.Voice = ListOfAllVoices(0)
             My.Settings.Speed = -4
@@ -112,7 +112,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllAuthorsToAuthorList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -137,7 +137,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllScheduleListItemsToScheduleListItemList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -247,7 +247,7 @@ Partial Public Class Manager
         'Add all schedule lists to list of schedule lists
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -272,7 +272,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllSchedulesToScheduleList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -297,7 +297,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllScheduleItemsToScheduleItemList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then
@@ -386,7 +386,7 @@ Partial Public Class Manager
     Public Sub ManagerAddAllWaitsToWaitList(StringPathToFolder As String, BooleanClearList As Boolean)
         Try
             'Get a list of files in the folder.
-            Dim ListOfFiles As New List(Of String)
+            Dim ListOfFiles As List(Of String)
             ListOfFiles = ManagerGetListOfFilesInFolder(StringPathToFolder)
             'Clear list items
             If BooleanClearList = True Then

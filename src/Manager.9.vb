@@ -301,7 +301,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Author]" Then
 
-                    Dim AuthorList As New List(Of Author)
+                    Dim AuthorList As List(Of Author)
 
                     AuthorList = CType(ObjectFromFile, List(Of Author))
 
@@ -331,7 +331,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.DreamScript]" Then
 
-                    Dim DreamScriptList As New List(Of DreamScript)
+                    Dim DreamScriptList As List(Of DreamScript)
 
                     DreamScriptList = CType(ObjectFromFile, List(Of DreamScript))
 
@@ -361,7 +361,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.CountTechnique]" Then
 
-                    Dim CountTechniqueList As New List(Of CountTechnique)
+                    Dim CountTechniqueList As List(Of CountTechnique)
 
                     CountTechniqueList = CType(ObjectFromFile, List(Of CountTechnique))
 
@@ -391,7 +391,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Sound]" Then
 
-                    Dim SoundList As New List(Of Sound)
+                    Dim SoundList As List(Of Sound)
 
                     SoundList = CType(ObjectFromFile, List(Of Sound))
 
@@ -421,7 +421,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleList]" Then
 
-                    Dim ScheduleListList As New List(Of ScheduleList)
+                    Dim ScheduleListList As List(Of ScheduleList)
 
                     ScheduleListList = CType(ObjectFromFile, List(Of ScheduleList))
 
@@ -451,7 +451,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleListItem]" Then
 
-                    Dim ScheduleListItemList As New List(Of ScheduleListItem)
+                    Dim ScheduleListItemList As List(Of ScheduleListItem)
 
                     ScheduleListItemList = CType(ObjectFromFile, List(Of ScheduleListItem))
 
@@ -481,7 +481,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Wait]" Then
 
-                    Dim WaitList As New List(Of Wait)
+                    Dim WaitList As List(Of Wait)
 
                     WaitList = CType(ObjectFromFile, List(Of Wait))
 
@@ -511,7 +511,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.Schedule]" Then
 
-                    Dim ScheduleList As New List(Of Schedule)
+                    Dim ScheduleList As List(Of Schedule)
 
                     ScheduleList = CType(ObjectFromFile, List(Of Schedule))
 
@@ -541,7 +541,7 @@ Partial Public Class Manager
 
                 If ObjectFromFile.GetType.ToString = "System.Collections.Generic.List`1[CanLucidDream.ScheduleItem]" Then
 
-                    Dim ScheduleItemList As New List(Of ScheduleItem)
+                    Dim ScheduleItemList As List(Of ScheduleItem)
 
                     ScheduleItemList = CType(ObjectFromFile, List(Of ScheduleItem))
 

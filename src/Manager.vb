@@ -378,28 +378,28 @@ Partial Public Class Manager
 
     Public Sub LoadAllListsOfObjects()
         Try
-            Dim _TempListOfAuthors As New List(Of Author)
+            Dim _TempListOfAuthors As List(Of Author)
             _TempListOfAuthors = LoadAuthorListFromFile(_ManagerPathToAuthorList)
 
             If _TempListOfAuthors IsNot Nothing Then
                 _ManagerListOfAuthors = _TempListOfAuthors
             End If
 
-            Dim _TempListOfCountTechniques As New List(Of CountTechnique)
+            Dim _TempListOfCountTechniques As List(Of CountTechnique)
             _TempListOfCountTechniques = LoadCountTechniqueListFromFile(_ManagerPathToCountTechniqueList)
 
             If _TempListOfCountTechniques IsNot Nothing Then
                 _ManagerListOfCountTechniques = _TempListOfCountTechniques
             End If
 
-            Dim _TempListOfDreamScripts As New List(Of DreamScript)
+            Dim _TempListOfDreamScripts As List(Of DreamScript)
             _TempListOfDreamScripts = LoadDreamScriptListFromFile(_ManagerPathToDreamScriptList)
 
             If _TempListOfDreamScripts IsNot Nothing Then
                 _ManagerListOfDreamScripts = _TempListOfDreamScripts
             End If
 
-            Dim _TempListOfSounds As New List(Of Sound)
+            Dim _TempListOfSounds As List(Of Sound)
             _TempListOfSounds = LoadSoundListFromFile(_ManagerPathToSoundsList)
 
             If _TempListOfSounds IsNot Nothing Then
@@ -407,35 +407,35 @@ Partial Public Class Manager
             End If
 
 
-            Dim _TempListOfScheduleList As New List(Of ScheduleList)
+            Dim _TempListOfScheduleList As List(Of ScheduleList)
             _TempListOfScheduleList = LoadScheduleListListfromFile(_ManagerPathToScheduleListList)
 
             If _TempListOfScheduleList IsNot Nothing Then
                 _ManagerListOfScheduleLists = _TempListOfScheduleList
             End If
 
-            Dim _TempListOfScheduleListItems As New List(Of ScheduleListItem)
+            Dim _TempListOfScheduleListItems As List(Of ScheduleListItem)
             _TempListOfScheduleListItems = LoadScheduleListItemListfromFile(_ManagerPathToScheduleListItemList)
 
             If _TempListOfScheduleListItems IsNot Nothing Then
                 _ManagerListOfScheduleListItems = _TempListOfScheduleListItems
             End If
 
-            Dim _TempListOfWaits As New List(Of Wait)
+            Dim _TempListOfWaits As List(Of Wait)
             _TempListOfWaits = LoadWaitListfromFile(_ManagerPathToWaitList)
 
             If _TempListOfWaits IsNot Nothing Then
                 _ManagerListOfWaits = _TempListOfWaits
             End If
 
-            Dim _TempListOfSchedules As New List(Of Schedule)
+            Dim _TempListOfSchedules As List(Of Schedule)
             _TempListOfSchedules = LoadScheduleListFromFile(_ManagerPathToScheduleList)
 
             If _TempListOfSchedules IsNot Nothing Then
                 _ManagerListOfSchedules = _TempListOfSchedules
             End If
 
-            Dim _TempListOfScheduleItems As New List(Of ScheduleItem)
+            Dim _TempListOfScheduleItems As List(Of ScheduleItem)
             _TempListOfScheduleItems = LoadScheduleItemListFromFile(_ManagerPathToScheduleItemList)
 
             If _TempListOfScheduleItems IsNot Nothing Then
