@@ -26,8 +26,7 @@ Public Class Controller
     Try
 
       ' Exact match on Name. The first match wins, and a missing name gives -1.
-      Dim Index As Int32 = ItemList.FindIndex(Function(item As t) item.Name = Name)
-      Return Index
+      Return ItemList.FindIndex(Function(item As t) item.Name = Name)
 
     Catch ex As Exception
       CommonActionsObject.ExceptionHandler(ex, True, True)

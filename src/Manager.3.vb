@@ -390,8 +390,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListItemInScheduleListItemList(ByVal StringScheduleListItemName As String, ByVal ScheduleListItemList As List(Of ScheduleListItem)) As Integer
         Try
-            Dim i As Integer = ScheduleListItemList.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = StringScheduleListItemName)
-            Return i
+            Return ScheduleListItemList.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = StringScheduleListItemName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -533,8 +532,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfDreamScriptInDreamScriptList(ByVal stringDreamScriptName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfDreamScripts.FindIndex(Function(DreamScript As DreamScript) DreamScript.Name = stringDreamScriptName)
-            Return i
+            Return _ManagerListOfDreamScripts.FindIndex(Function(DreamScript As DreamScript) DreamScript.Name = stringDreamScriptName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -546,8 +544,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListInScheduleListList(ByVal stringScheduleListName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfScheduleLists.FindIndex(Function(ScheduleList As ScheduleList) ScheduleList.Name = stringScheduleListName)
-            Return i
+            Return _ManagerListOfScheduleLists.FindIndex(Function(ScheduleList As ScheduleList) ScheduleList.Name = stringScheduleListName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -560,8 +557,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListItemInScheduleListItemList(ByVal stringScheduleListItemName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfScheduleListItems.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = stringScheduleListItemName)
-            Return i
+            Return _ManagerListOfScheduleListItems.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = stringScheduleListItemName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -574,8 +570,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfScheduleListItemInScheduleListObjectScheduleListItemList(ByVal stringScheduleListItemName As String, ByVal ScheduleListObject As ScheduleList) As Integer
         Try
-            Dim i As Integer = ScheduleListObject.ItemList.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = stringScheduleListItemName)
-            Return i
+            Return ScheduleListObject.ItemList.FindIndex(Function(ScheduleListItem As ScheduleListItem) ScheduleListItem.Name = stringScheduleListItemName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -587,8 +582,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfWaitInWaitList(ByVal stringWaitName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfWaits.FindIndex(Function(Wait As Wait) Wait.Name = stringWaitName)
-            Return i
+            Return _ManagerListOfWaits.FindIndex(Function(Wait As Wait) Wait.Name = stringWaitName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -601,8 +595,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfAuthorInAuthorList(ByVal stringAuthorName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfAuthors.FindIndex(Function(Author As Author) Author.Name = stringAuthorName)
-            Return i
+            Return _ManagerListOfAuthors.FindIndex(Function(Author As Author) Author.Name = stringAuthorName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
@@ -614,8 +607,7 @@ Partial Public Class Manager
     ''' </summary>
     Public Function ManagerGetIndexOfSoundInSoundList(ByVal stringSoundName As String) As Integer
         Try
-            Dim i As Integer = _ManagerListOfSounds.FindIndex(Function(Sound As Sound) Sound.Name = stringSoundName)
-            Return i
+            Return _ManagerListOfSounds.FindIndex(Function(Sound As Sound) Sound.Name = stringSoundName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1

@@ -309,8 +309,7 @@ Partial Public Class Manager
         Try
             ' FindIndex returns the first match, while the ManagerGet... lookups return the last.
             ' With repeated names the two can point at different entries.
-            Dim intIndex As Integer = ListOfDreamScriptObjects.FindIndex(Function(c) c.Name = DreamScriptObjectName)
-            Return intIndex
+            Return ListOfDreamScriptObjects.FindIndex(Function(c) c.Name = DreamScriptObjectName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             ' As for a miss, -1 is returned, so an exception is not taken for the first position.

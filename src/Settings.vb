@@ -46,9 +46,7 @@ Imports System.Runtime.Serialization.Formatters.Binary
     ''' </summary>
     Public Function GetIndexOfColumnHeaderObjectInColumnHeaderObjectList(ByVal ColumnHeaderObjectName As String, ByVal ListOfColumnHeaderObjects As System.Collections.Generic.List(Of System.Windows.Forms.ColumnHeader)) As Integer
         Try
-            Dim Index As Integer
-            Index = ListOfColumnHeaderObjects.FindIndex(Function(item As System.Windows.Forms.ColumnHeader) item.Name = ColumnHeaderObjectName)
-            Return Index
+            Return ListOfColumnHeaderObjects.FindIndex(Function(item As System.Windows.Forms.ColumnHeader) item.Name = ColumnHeaderObjectName)
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)
             Return -1
