@@ -48,7 +48,7 @@ Public Class FormListOfScheduleListItems
                 MessageBox.Show("Please select one ScheduleList Item to open", "Open", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim ScheduleListItemObject As New ScheduleListItem
-                ScheduleListItemObject = DirectCast(ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(ListViewListOfScheduleListItems.SelectedItems.Item(0).Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True), ScheduleListItem)
+                ScheduleListItemObject = ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(ListViewListOfScheduleListItems.SelectedItems.Item(0).Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True)
 
                 If _ListForOpening Then
                     If ModuleManager.ManagerObject.IsObjectLocked(ScheduleListItemObject, False, ModuleManager.ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
@@ -193,7 +193,7 @@ Public Class FormListOfScheduleListItems
             If MessageBox.Show("Are you sure you wish to remove the " & SelectedListViewItems.Count & " selected items? They will be removed permanently", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 For Each selectedCell In SelectedListViewItems
                     Dim SelectedListViewItem As ListViewItem = ListViewListOfScheduleListItems.Items(CInt(selectedCell.ToString))
-                    Dim ScheduleListItemObject As ScheduleListItem = DirectCast(ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(SelectedListViewItem.Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, False), ScheduleListItem)
+                    Dim ScheduleListItemObject As ScheduleListItem = ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(SelectedListViewItem.Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, False)
                     If ScheduleListItemObject.IsASample = True AndAlso ModuleManager.ManagerObject.ManagerSampleObjectsCannotBeDeleted = True Then
                         MessageBox.Show("Sample objects cannot be deleted", "Sample", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
@@ -232,7 +232,7 @@ Public Class FormListOfScheduleListItems
                 MessageBox.Show("Please select one ScheduleList Item to edit", "Edit", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 Dim ScheduleListItemObject As New ScheduleListItem
-                ScheduleListItemObject = DirectCast(ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(ListViewListOfScheduleListItems.SelectedItems.Item(0).Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True), ScheduleListItem)
+                ScheduleListItemObject = ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(ListViewListOfScheduleListItems.SelectedItems.Item(0).Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True)
                 If ModuleManager.ManagerObject.IsObjectLocked(ScheduleListItemObject, False, ModuleManager.ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -275,7 +275,7 @@ Public Class FormListOfScheduleListItems
 
             'Copy individual item and add to list
             Dim thisScheduleListItem As New ScheduleListItem
-            thisScheduleListItem = DirectCast(ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(selecteditem, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True), ScheduleListItem)
+            thisScheduleListItem = ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(selecteditem, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True)
             If thisScheduleListItem.IsASample = True AndAlso ModuleManager.ManagerObject.ManagerSampleFilesCannotBeCopied = True Then
                 MessageBox.Show("Sample objects cannot be copied", "Sample", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
@@ -341,7 +341,7 @@ Public Class FormListOfScheduleListItems
                 If FolderBrowserDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                     For Each selectedCell In SelectedIndex
                         Dim SelectedListViewItem As ListViewItem = ListViewListOfScheduleListItems.Items(CInt(selectedCell.ToString))
-                        Dim ScheduleListItemObject As ScheduleListItem = DirectCast(ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(SelectedListViewItem.Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True), ScheduleListItem)
+                        Dim ScheduleListItemObject As ScheduleListItem = ModuleManager.ManagerObject.ManagerGetScheduleListItemFromListOfScheduleListItems(SelectedListViewItem.Text, ModuleManager.ManagerObject.ManagerListOfScheduleListItems, True)
                         If ModuleManager.ManagerObject.IsObjectLocked(ScheduleListItemObject, False, ModuleManager.ManagerObject.ManagerLockedObjectsCannotBeOpened) Then
                             MessageBox.Show(ScheduleListItemObject.Name & " is locked or contains locked items and cannot be exported to XML", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Else
