@@ -219,21 +219,21 @@ Partial Public Class FormOpening
                     If Schedule IsNot Nothing Then
                         If Schedule.GetType.Name = "Schedule" Then
                             'Import Schedule to Schedule List
-                            Dim Schedule1 As Schedule = CType(Schedule, Schedule)
+                            Dim OpenedSchedule As Schedule = CType(Schedule, Schedule)
 
                             Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Schedule to the current list of Schedules?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
                                 Exit Sub
                             End If
                             If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
-                                If ManagerObject.ManagerIsScheduleNameUnique(Schedule1.Name, ManagerObject.ManagerListOfSchedules, "") = False Then
+                                If ManagerObject.ManagerIsScheduleNameUnique(OpenedSchedule.Name, ManagerObject.ManagerListOfSchedules, "") = False Then
 
                                     Dim NameList As List(Of String) = ManagerObject.ManagerGetListOfScheduleNames
-                                    Dim UniqueName As String = CommonActionsObject.CalculateAndGenerateUniqueName(Schedule1.Name, NameList, False)
+                                    Dim UniqueName As String = CommonActionsObject.CalculateAndGenerateUniqueName(OpenedSchedule.Name, NameList, False)
                                     If MessageBox.Show("The Schedule you are opening has the same name as a Schedule in your current list. If you wish to add this Schedule to your current list, it will be renamed to '" & UniqueName & "'. Do you wish to continue?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
 
 
-                                        Schedule1.Name = UniqueName
+                                        OpenedSchedule.Name = UniqueName
 
 
                                     Else
@@ -244,18 +244,18 @@ Partial Public Class FormOpening
                                 End If
 
 
-                                ManagerObject.ManagerAddScheduleToScheduleList(Schedule1, False, True)
-                                If ManagerObject.IsObjectLocked(Schedule1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                                ManagerObject.ManagerAddScheduleToScheduleList(OpenedSchedule, False, True)
+                                If ManagerObject.IsObjectLocked(OpenedSchedule, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormSchedule.LoadDetailsToForm(Schedule1.Clone(), True, "")
+                                FormSchedule.LoadDetailsToForm(OpenedSchedule.Clone(), True, "")
                             Else
-                                If ManagerObject.IsObjectLocked(Schedule1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                                If ManagerObject.IsObjectLocked(OpenedSchedule, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormSchedule.LoadDetailsToForm(Schedule1, False, "")
+                                FormSchedule.LoadDetailsToForm(OpenedSchedule, False, "")
 
                             End If
 
@@ -306,20 +306,20 @@ Partial Public Class FormOpening
                     If ScheduleItem IsNot Nothing Then
                         If ScheduleItem.GetType.Name = "ScheduleItem" Then
                             'Import ScheduleItem to Schedule Item List
-                            Dim ScheduleItem1 As ScheduleItem = CType(ScheduleItem, ScheduleItem)
+                            Dim OpenedScheduleItem As ScheduleItem = CType(ScheduleItem, ScheduleItem)
                             Dim AddMessageBoxResult As DialogResult = MessageBox.Show("Do you wish to add this Schedule Item to the current list of Schedule Items?", "Add", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                             If AddMessageBoxResult = Windows.Forms.DialogResult.Cancel Then
                                 Exit Sub
                             End If
                             If AddMessageBoxResult = Windows.Forms.DialogResult.Yes Then
-                                If ManagerObject.ManagerIsScheduleItemNameUnique(ScheduleItem1.Name, ManagerObject.ManagerListOfScheduleItems, False, "") = False Then
+                                If ManagerObject.ManagerIsScheduleItemNameUnique(OpenedScheduleItem.Name, ManagerObject.ManagerListOfScheduleItems, False, "") = False Then
 
                                     Dim NameList As List(Of String) = ManagerObject.ManagerGetListOfScheduleItemNamesFromAScheduleItemList(ManagerObject.ManagerListOfScheduleItems)
-                                    Dim UniqueName As String = CommonActionsObject.CalculateAndGenerateUniqueName(ScheduleItem1.Name, NameList, False)
+                                    Dim UniqueName As String = CommonActionsObject.CalculateAndGenerateUniqueName(OpenedScheduleItem.Name, NameList, False)
                                     If MessageBox.Show("The Schedule Item you are opening has the same name as a Schedule Item in your current list. If you wish to add this Schedule Item to your current list, it will be renamed to '" & UniqueName & "'. Do you wish to continue?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
 
 
-                                        ScheduleItem1.Name = UniqueName
+                                        OpenedScheduleItem.Name = UniqueName
 
 
                                     Else
@@ -329,19 +329,19 @@ Partial Public Class FormOpening
                                 End If
 
 
-                                ManagerObject.ManagerAddScheduleItemToScheduleItemList(ScheduleItem1, False, True)
-                                If ManagerObject.IsObjectLocked(ScheduleItem1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                                ManagerObject.ManagerAddScheduleItemToScheduleItemList(OpenedScheduleItem, False, True)
+                                If ManagerObject.IsObjectLocked(OpenedScheduleItem, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormScheduleItem.LoadScheduleItemDetailsToForm(ScheduleItem1.Clone(), True, "FormOpening", False, 0)
+                                FormScheduleItem.LoadScheduleItemDetailsToForm(OpenedScheduleItem.Clone(), True, "FormOpening", False, 0)
                             Else
 
-                                If ManagerObject.IsObjectLocked(ScheduleItem1, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
+                                If ManagerObject.IsObjectLocked(OpenedScheduleItem, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub
                                 End If
-                                FormScheduleItem.LoadScheduleItemDetailsToForm(ScheduleItem1, False, "FormOpening", False, 0)
+                                FormScheduleItem.LoadScheduleItemDetailsToForm(OpenedScheduleItem, False, "FormOpening", False, 0)
                             End If
 
 
@@ -437,11 +437,11 @@ Partial Public Class FormOpening
             Dim SecondsUntilPlay As Double = DateDiff(DateInterval.Second, Now, Schedule.ScheduleItemList(0).StartTime)
             Dim SecondsUntilPlaySpanObject As TimeSpan = TimeSpan.FromSeconds(SecondsUntilPlay)
             For ScheduleItemIndex As Integer = 0 To Schedule.ScheduleItemList.Count - 1
-                Dim SecondsUntilPlay2 As Double = DateDiff(DateInterval.Second, Now, Schedule.ScheduleItemList(ScheduleItemIndex).StartTime)
-                If SecondsUntilPlay2 < SecondsUntilPlay Then
+                Dim SecondsUntilThisItemPlays As Double = DateDiff(DateInterval.Second, Now, Schedule.ScheduleItemList(ScheduleItemIndex).StartTime)
+                If SecondsUntilThisItemPlays < SecondsUntilPlay Then
                     NameOfScheduleItemToPlay = Schedule.ScheduleItemList(ScheduleItemIndex).Name
-                    SecondsUntilPlaySpanObject = TimeSpan.FromSeconds(SecondsUntilPlay2)
-                    SecondsUntilPlay = SecondsUntilPlay2
+                    SecondsUntilPlaySpanObject = TimeSpan.FromSeconds(SecondsUntilThisItemPlays)
+                    SecondsUntilPlay = SecondsUntilThisItemPlays
 
                 End If
             Next
@@ -469,8 +469,8 @@ Partial Public Class FormOpening
             Dim SecondsUntilPlaySpanObjectList As New List(Of TimeSpan)
             Dim ScheduleItemToPlayHasBeenFound As Boolean = False
             For ScheduleItemIndex As Integer = 0 To Schedule.ScheduleItemList.Count - 1
-                Dim SecondsUntilPlay2 As Double = DateDiff(DateInterval.Second, Now, Schedule.ScheduleItemList(ScheduleItemIndex).StartTime)
-                Dim SecondsUntilPlaySpanObject As TimeSpan = TimeSpan.FromSeconds(SecondsUntilPlay2)
+                Dim SecondsUntilThisItemPlays As Double = DateDiff(DateInterval.Second, Now, Schedule.ScheduleItemList(ScheduleItemIndex).StartTime)
+                Dim SecondsUntilPlaySpanObject As TimeSpan = TimeSpan.FromSeconds(SecondsUntilThisItemPlays)
                 If SecondsUntilPlaySpanObject > TimeSpan.Zero Then ScheduleItemToPlayHasBeenFound = True
                 SecondsUntilPlaySpanObjectList.Add(SecondsUntilPlaySpanObject)
 

@@ -148,10 +148,10 @@ Partial Public Class Manager
                 ObjectDeserialized = SerializationClassLibraryObject.DeserializeDESObjectFromFile(StringPathToFolder & ListOfFiles(iCounter))
                 If ObjectDeserialized Is Nothing = False Then
                     If ObjectDeserialized.GetType.Name = "ScheduleListItem" Then
-                        Dim SceduleListItem As ScheduleListItem
-                        SceduleListItem = ObjectDeserialized
-                        SceduleListItem.FileNameSavedToFile = CommonActionsObject.RemoveFileExtensionFromFileName(ListOfFiles(iCounter))
-                        ManagerAddScheduleListItemToScheduleListItemList(SceduleListItem, False, False)
+                        Dim ScheduleListItem As ScheduleListItem
+                        ScheduleListItem = ObjectDeserialized
+                        ScheduleListItem.FileNameSavedToFile = CommonActionsObject.RemoveFileExtensionFromFileName(ListOfFiles(iCounter))
+                        ManagerAddScheduleListItemToScheduleListItemList(ScheduleListItem, False, False)
                     End If
                 End If
             Next

@@ -389,10 +389,10 @@ Public Class ApplicationVersion
         Try
             Dim location1IsGood As Boolean = CheckVersionFile(ApplicationName, _VersionFileLocationOne)
             Dim location2IsGood As Boolean = CheckVersionFile(ApplicationName, _VersionFileLocationTwo)
-            Dim location1IsGood2 As Boolean = CheckVersionInformationFile(ApplicationName, _VersionFileLocationOne)
-            Dim location2IsGood2 As Boolean = CheckVersionInformationFile(ApplicationName, _VersionFileLocationTwo)
+            Dim location1InformationIsGood As Boolean = CheckVersionInformationFile(ApplicationName, _VersionFileLocationOne)
+            Dim location2InformationIsGood As Boolean = CheckVersionInformationFile(ApplicationName, _VersionFileLocationTwo)
 
-            If location1IsGood = True AndAlso location2IsGood = True AndAlso location1IsGood2 = True AndAlso location2IsGood2 = True Then
+            If location1IsGood = True AndAlso location2IsGood = True AndAlso location1InformationIsGood = True AndAlso location2InformationIsGood = True Then
                 Return True
             Else
                 Return False
