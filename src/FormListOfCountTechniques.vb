@@ -364,7 +364,7 @@ Public Class FormListOfCountTechniques
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ListViewListOfDreamScripts_ColumnClick(sender As System.Object, e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewListOfCountTechniques.ColumnClick
+    Private Sub ListViewListOfCountTechniques_ColumnClick(sender As System.Object, e As System.Windows.Forms.ColumnClickEventArgs) Handles ListViewListOfCountTechniques.ColumnClick
         Try
             ' Determine whether the column is the same as the last column clicked.
             If e.Column = lvwColumnSorter.SortColumn Then
@@ -406,7 +406,7 @@ Public Class FormListOfCountTechniques
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ListViewListOfDreamScripts_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewListOfCountTechniques.SelectedIndexChanged
+    Private Sub ListViewListOfCountTechniques_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewListOfCountTechniques.SelectedIndexChanged
         'Do nothing
     End Sub
 

@@ -186,7 +186,7 @@ Partial Public Class FormOpening
 
     End Sub
 
-    Private Sub ToolStripMenuPlay_Click(sender As Object, e As EventArgs) Handles ToolStripMenuActionPlay.Click
+    Private Sub ToolStripMenuActionPlay_Click(sender As Object, e As EventArgs) Handles ToolStripMenuActionPlay.Click
         Try
             If ValidateGroupBoxPlay() Then
                 If _IsDreamScriptToBePlayed Then

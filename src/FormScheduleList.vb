@@ -492,7 +492,7 @@ Public Class FormScheduleList
         End Try
     End Sub
 
-    Private Sub ComboBoxBasicDreamScriptAuthor_Validating(sender As Object, e As CancelEventArgs) Handles ComboBoxScheduleListAuthor.Validating
+    Private Sub ComboBoxScheduleListAuthor_Validating(sender As Object, e As CancelEventArgs) Handles ComboBoxScheduleListAuthor.Validating
         Try
             With ManagerObject
                 If ComboBoxScheduleListAuthor.Text = "" Or ComboBoxScheduleListAuthor.Text = "Create..." Then
@@ -506,7 +506,7 @@ Public Class FormScheduleList
         End Try
     End Sub
 
-    Private Sub ComboBoxBasicDreamScriptAuthor_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxScheduleListAuthor.SelectedIndexChanged
+    Private Sub ComboBoxScheduleListAuthor_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxScheduleListAuthor.SelectedIndexChanged
         Try
             If ComboBoxScheduleListAuthor.Text = "Create..." Then
                 FormAuthor.NewAuthor("ScheduleList")

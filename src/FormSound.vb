@@ -348,7 +348,7 @@ Public Class FormSound
         End Try
     End Sub
 
-    Private Sub ComboBoxScheduleListAuthor_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxAuthor.SelectedIndexChanged
+    Private Sub ComboBoxAuthor_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxAuthor.SelectedIndexChanged
         Try
             ' Choosing "Create..." opens the author form. ComboBoxAuthor_Validating rejects this
             ' entry, so it can never be saved as the author.

@@ -287,7 +287,7 @@ Public Class FormWait
     ''' Both radio buttons are in PanelWaitTime, so changing either one also raises this event on
     ''' RadioButtonWaitSeconds. One handler therefore covers both.
     ''' </summary>
-    Private Sub RadioButtonWaitMilliSeconds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonWaitSeconds.CheckedChanged
+    Private Sub RadioButtonWaitSeconds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonWaitSeconds.CheckedChanged
         Try
             TextBoxWaitSeconds.Enabled = RadioButtonWaitSeconds.Checked
             TextBoxWait24HourFormat.Enabled = RadioButtonWait24HourFormat.Checked
@@ -313,7 +313,7 @@ Public Class FormWait
         End If
     End Sub
 
-    Private Sub TextBoxWaitMilliseconds_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxWaitSeconds.Validating
+    Private Sub TextBoxWaitSeconds_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxWaitSeconds.Validating
         If RadioButtonWaitSeconds.Checked = True Then
             Dim FormattedText As Integer
             ' The value must be a whole number, and negatives are rejected. Zero passes this
