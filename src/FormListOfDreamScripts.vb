@@ -140,7 +140,7 @@ Public Class FormListOfDreamScripts
         Try
             Dim ColumnHeaderList As List(Of ColumnHeader) = New List(Of ColumnHeader)
             For Each ColumnName As String In ListOfListViewColumns
-                Dim ColumnHeaderItem As New ColumnHeader
+                Dim ColumnHeaderItem As ColumnHeader
                 ColumnHeaderItem = ModuleManager.ApplicationSettingsObject.GetColumnHeaderViaName(ColumnName)
                 ColumnHeaderList.Add(ColumnHeaderItem)
             Next

@@ -117,7 +117,7 @@ Public Class FormListOfScheduleListItems
         Try
             Dim columnheaderlist As New List(Of ColumnHeader)
             For Each columnheadername In ListOfListViewColumns
-                Dim columnheader As New ColumnHeader
+                Dim columnheader As ColumnHeader
                 columnheader = ModuleManager.ApplicationSettingsObject.GetColumnHeaderViaName(columnheadername)
                 columnheaderlist.Add(columnheader)
             Next

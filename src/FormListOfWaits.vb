@@ -182,7 +182,7 @@ Public Class FormListOfWaits
 
             For Each ColumnHeaderName As String In ListOfListViewColumns
 
-                Dim CH As New ColumnHeader
+                Dim CH As ColumnHeader
                 CH = ApplicationSettingsObject.GetColumnHeaderViaName(ColumnHeaderName)
 
                 'Add this column header to the list'
