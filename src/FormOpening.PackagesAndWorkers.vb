@@ -293,6 +293,7 @@ Partial Public Class FormOpening
             'Set Secondsdifference
             Dim SecondsDifference As Double = DateDiff(DateInterval.Second, Now, ScheduleListItemBackGroundWorkerToDoWorkOn.EndDate)
             Dim ts As TimeSpan = TimeSpan.FromSeconds(SecondsDifference)
+            Dim ShownStatusText As String = Nothing
             Do
 
                 ' This check runs before the cancellation check. When the stop flag is set,
@@ -319,7 +320,11 @@ Partial Public Class FormOpening
                         ' The custom TimeSpan format escapes the space and colons with
                         ' backslashes. For example, 3725 seconds shows as "00 01:02:05".
                         Dim StatusText As String = "Playing ID " & ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList & " : " & _CurrentlyPlayingScheduleList(ScheduleListItemBackGroundWorkerToDoWorkOn.IndexInScheduleListPlayingItemList).Name & ". Time until next ScheduleList Item: " & ts.ToString("dd\ hh\:mm\:ss")
-                        Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub() ToolStripNextPlayTime.Text = StatusText))
+                        ' The loop does not sleep, so the UI thread is asked only when the text changes.
+                        If StatusText <> ShownStatusText Then
+                            ShownStatusText = StatusText
+                            Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub() ToolStripNextPlayTime.Text = StatusText))
+                        End If
                     End If
 
                 End If
