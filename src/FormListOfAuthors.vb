@@ -78,9 +78,7 @@ Public Class FormListOfAuthors
                 SelectedItemName = lvi.Text
             Next
             Dim ListItemNames As New List(Of String)
-            For Each ItemName As String In ManagerObject.ManagerGetListOfAuthorNames()
-                ListItemNames.Add(ItemName)
-            Next
+            ListItemNames.AddRange(ManagerObject.ManagerGetListOfAuthorNames())
             Dim current_name As String = ""
             For Each lvi As ListViewItem In listviewItemList.SelectedItems
                 current_name = lvi.Text

@@ -288,9 +288,7 @@ Public Class FormListOfScheduleItems
 
             ' Names are gathered from the manager list, so rows hidden by a search filter are
             ' also checked for uniqueness.
-            For Each ItemName As String In ManagerObject.ManagerGetListOfScheduleItemNames()
-                ScheduleItemNameList.Add(ItemName)
-            Next
+            ScheduleItemNameList.AddRange(ManagerObject.ManagerGetListOfScheduleItemNames())
 
             'Create unique name based on selected copy object
             Dim SelectedName As String = ""

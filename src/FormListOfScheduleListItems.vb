@@ -262,9 +262,7 @@ Public Class FormListOfScheduleListItems
 
             'List all the names of the items in the list
             Dim itemlist As New List(Of String)
-            For Each ListItemName As String In ModuleManager.ManagerObject.ManagerGetListOfScheduleListItemNames()
-                itemlist.Add(ListItemName)
-            Next
+            itemlist.AddRange(ModuleManager.ManagerObject.ManagerGetListOfScheduleListItemNames())
 
             'Checks for selected item and generates unique name
             Dim selecteditem As String = ""

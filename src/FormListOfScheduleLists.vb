@@ -199,10 +199,7 @@ Public Class FormListOfScheduleLists
                 'Now we can populate a list with all the NAMES of the items in the List
                 Dim listViewAllItemNamersList As New List(Of String)
 
-                Dim listviewItemLoop As ListViewItem
-                For Each storedItemName As String In ModuleManager.ManagerObject.ManagerGetListOfScheduleListNames()
-                    listViewAllItemNamersList.Add(storedItemName)
-                Next
+                listViewAllItemNamersList.AddRange(ModuleManager.ManagerObject.ManagerGetListOfScheduleListNames())
 
                 Dim selectedItemName As String = ""
                 Dim selectedListViewItemInLoop As ListViewItem

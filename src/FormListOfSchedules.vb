@@ -269,9 +269,6 @@ Public Class FormListOfSchedules
                 SelectedListName = SelectedItem.Text
             Next
 
-            For Each SelectedItem In ListViewItemList.Items
-                NameList.Add(SelectedItem.Text)
-            Next
             NameList.AddRange(ManagerObject.ManagerGetListOfScheduleNames())
             For Each SelectedItem In ListViewItemList.SelectedItems
                 ItemName = SelectedItem.Text

@@ -195,9 +195,7 @@ Public Class FormListOfSounds
                     OriginalName = item.Text
                 Next
                 Dim NameList As New List(Of String)
-                For Each ItemName As String In ManagerObject.ManagerGetListOfSoundNames()
-                    NameList.Add(ItemName)
-                Next
+                NameList.AddRange(ManagerObject.ManagerGetListOfSoundNames())
                 Dim Name As String = ""
                 For Each item As ListViewItem In listviewItemList.SelectedItems
                     Name = item.Text

@@ -219,9 +219,7 @@ Public Class FormListOfWaits
 
             'Get a list of current names'
             Dim listOfWaitNames As New List(Of String)
-            For Each WaitName As String In ManagerObject.ManagerGetListOfWaitNames()
-                listOfWaitNames.Add(WaitName)
-            Next
+            listOfWaitNames.AddRange(ManagerObject.ManagerGetListOfWaitNames())
 
             'Need to get a copy name'
             Dim selectedWaitName As String = ""

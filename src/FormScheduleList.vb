@@ -446,7 +446,6 @@ Public Class FormScheduleList
             If MessageBox.Show("Are you sure you wish to remove the " & indices.Count & " selected items?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 For index = selectedNames.Count - 1 To 0 Step -1
                     Dim itemName As String = selectedNames(index)
-                    If Not ScheduleListObjectScheduleListItemList.Exists(Function(s) s.Name = itemName) Then Continue For
 
                     iLoopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsALoopScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
                     iStopScheduleListCount = ManagerObject.ManagerIsScheduleListItemReferencedAsAStopScheduleListItem(itemName, ScheduleListObjectScheduleListItemList)
