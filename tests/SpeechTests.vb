@@ -9,6 +9,7 @@ Public Class SpeechTests
     ''' The Manager started and a voice the forms accept in the settings.
     ''' </summary>
     Private Shared Sub Prepare()
+        UseWindowContext()
         ModuleManager.StartUp()
         StoreTestVoice()
     End Sub

@@ -8,21 +8,67 @@ Imports Xunit.Sdk
 ''' <summary>
 ''' As at the program's start, every test runs on a thread with a window context, and the shared
 ''' synthesizer (which sends its completions to the context it was made on) is made there once.
+''' After the test, what the program still has running or posted there is let run to its end, so
+''' that none of it reaches the next test.
 ''' </summary>
 <AttributeUsage(AttributeTargets.Class)>
 Public Class WindowThreadAttribute
     Inherits BeforeAfterTestAttribute
 
     Private Shared SynthesizerMade As Boolean
+    Private _SavedContext As SynchronizationContext
 
     Public Overrides Sub Before(methodUnderTest As MethodInfo)
-        If Not TypeOf SynchronizationContext.Current Is WindowsFormsSynchronizationContext Then
-            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        End If
+        _SavedContext = SynchronizationContext.Current
+        If WindowContext.Current Is Nothing Then WindowContext.Current = New WindowContext
+        SynchronizationContext.SetSynchronizationContext(WindowContext.Current)
         If Not SynthesizerMade Then
             ModuleManager.SpeechSynthesizerObject = New System.Speech.Synthesis.SpeechSynthesizer
             SynthesizerMade = True
         End If
+    End Sub
+
+    Public Overrides Sub After(methodUnderTest As MethodInfo)
+        Try
+            Assert.True(RunUntil(Function() WindowContext.Current.Pending = 0, 10), "The program's workers or completions had not ended 10 s after the test.")
+        Finally
+            SynchronizationContext.SetSynchronizationContext(_SavedContext)
+        End Try
+    End Sub
+End Class
+
+''' <summary>
+''' A window context that counts the workers started on it (a BackgroundWorker, from RunWorkerAsync until it has
+''' posted its completion) and what is posted to it and has not run yet.
+''' </summary>
+Friend Class WindowContext
+    Inherits SynchronizationContext
+
+    Friend Shared Current As WindowContext
+    Friend Pending As Integer
+    Private ReadOnly _Window As New WindowsFormsSynchronizationContext
+
+    Public Overrides Sub OperationStarted()
+        Interlocked.Increment(Pending)
+    End Sub
+
+    Public Overrides Sub OperationCompleted()
+        Interlocked.Decrement(Pending)
+    End Sub
+
+    Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+        Interlocked.Increment(Pending)
+        _Window.Post(Sub(s)
+                         Try
+                             d(s)
+                         Finally
+                             Interlocked.Decrement(Pending)
+                         End Try
+                     End Sub, state)
+    End Sub
+
+    Public Overrides Sub Send(d As SendOrPostCallback, state As Object)
+        _Window.Send(d, state)
     End Sub
 End Class
 
@@ -38,6 +84,7 @@ Friend Module WindowTestSupport
     ''' worker calls back), shown with a voice set so that no message box is raised.
     ''' </summary>
     Friend Function MainWindow() As FormOpening
+        UseWindowContext()
         Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
         StoreTestVoice()
         ModuleManager.StartUp()
@@ -92,6 +139,16 @@ Friend Module WindowTestSupport
         Loop
         Return Condition()
     End Function
+
+    ''' <summary>
+    ''' Puts the test's window context in place of the one that xunit wraps around it for the test method. xunit
+    ''' waits, when the method returns, for what was posted through its wrapper; a speech or worker completion
+    ''' posted as the test ends would wait there for this thread, which no longer pumps, and the run would hang.
+    ''' After lets such work end instead. Called first by the tests that speak or play.
+    ''' </summary>
+    Friend Sub UseWindowContext()
+        SynchronizationContext.SetSynchronizationContext(WindowContext.Current)
+    End Sub
 
     ''' <summary>
     ''' Answers the program's message boxes and file dialog in turn, as a user would while the program waits on
