@@ -20,7 +20,6 @@ Public Class WindowThreadAttribute
 
     Public Overrides Sub Before(methodUnderTest As MethodInfo)
         _SavedContext = SynchronizationContext.Current
-        If WindowContext.Current Is Nothing Then WindowContext.Current = New WindowContext
         SynchronizationContext.SetSynchronizationContext(WindowContext.Current)
         If Not SynthesizerMade Then
             ModuleManager.SpeechSynthesizerObject = New System.Speech.Synthesis.SpeechSynthesizer
@@ -44,7 +43,7 @@ End Class
 Friend Class WindowContext
     Inherits SynchronizationContext
 
-    Friend Shared Current As WindowContext
+    Friend Shared ReadOnly Current As New WindowContext
     Friend Pending As Integer
     Private ReadOnly _Window As New WindowsFormsSynchronizationContext
 
