@@ -467,7 +467,7 @@ Public Class FormSchedule
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(ListIndex), True, "FormSchedule", True, ListIndex)
+                FormScheduleItem.LoadScheduleItemDetailsToForm(Me.ScheduleObjectScheduleItemList(ListIndex).Clone(), True, "FormSchedule", True, ListIndex)
             Next
 
         Catch ex As Exception

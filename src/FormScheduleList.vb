@@ -426,7 +426,7 @@ Public Class FormScheduleList
                     MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(ScheduleListObjectScheduleListItemList(index.ToString()), True, True, index.ToString(), "FormScheduleList")
+                FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(ScheduleListObjectScheduleListItemList(index.ToString()).Clone(), True, True, index.ToString(), "FormScheduleList")
             Next
         Catch ex As Exception
             CommonActionsObject.ExceptionHandler(ex, True, True)

@@ -3,7 +3,7 @@ Imports System.Xml
 ''' <summary>
 ''' Schedule, Schedule Item, ScheduleList and ScheduleList Item: the editors' OK, the list forms'
 ''' Copy, Remove, Clear and Export XML, the WBTB and CAT builders and the name and reference rules.
-''' No path here reaches a message box.
+''' The message boxes and file dialogs that a path reaches are answered by AnswerDialogs.
 ''' </summary>
 <WindowThread>
 Public Class ScheduleEditorTests
@@ -70,6 +70,7 @@ Public Class ScheduleEditorTests
         Dim Item As New ScheduleListItem
         Item.Name = Name
         Item.Type = Type
+        Item.Author = NewAuthor(TestAuthorName)
         If Type = "Loop" Then Item.LoopScheduleListItemName = Target
         If Type = "Stop ScheduleList Item" Then Item.StopScheduleListItemName = Target
         Return Item
@@ -334,6 +335,79 @@ Public Class ScheduleEditorTests
         End Try
         Assert.Empty(Unexpected)
         Assert.Equal({"Second"}, Editor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub AnItemEditedFromAnOpenScheduleListOrScheduleIsLeftAsItWasWhenSaveAsAndTheEditorAreCancelled()
+        StartWithAnAuthor()
+        Dim Unexpected As New List(Of String)
+        Dim ListEditor As FormScheduleList = DefaultForm(Of FormScheduleList)()
+        Dim ListItemEditor As FormScheduleListItem = DefaultForm(Of FormScheduleListItem)()
+        Try
+            ListEditor.Show()
+            ListEditor.ScheduleListObjectScheduleListItemList = New List(Of ScheduleListItem) From {NewListItem("Target", "Wait", ""), NewListItem("Again", "Loop", "Target")}
+            Dim Items As ListView = Find(Of ListView)(ListEditor, "ListViewListOfScheduleListItems")
+            ListEditor.LoadAllScheduleListItemsToListView(Items, ListEditor.ScheduleListObjectScheduleListItemList)
+            Items.Items(0).Selected = True
+            Find(Of Button)(ListEditor, "ButtonEditItem").PerformClick()
+            Find(Of TextBox)(ListItemEditor, "TextBoxScheduleListItemName").Text = "Renamed"
+            Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Cancel"}), Unexpected)
+                CType(Member(ListItemEditor, "ToolStripMenuSaveAs"), ToolStripMenuItem).PerformClick()
+            End Using
+            Find(Of Button)(ListItemEditor, "ButtonCancel").PerformClick()
+            Assert.Equal({"Target", "Again"}, ListEditor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
+            Assert.Equal("Target", ListEditor.ScheduleListObjectScheduleListItemList(1).LoopScheduleListItemName)
+
+            ' OK puts the renamed item in its place, and the Loop follows it.
+            Items.Items(0).Selected = True
+            Find(Of Button)(ListEditor, "ButtonEditItem").PerformClick()
+            ListItemEditor = DefaultForm(Of FormScheduleListItem)()
+            Find(Of TextBox)(ListItemEditor, "TextBoxScheduleListItemName").Text = "Renamed"
+            Find(Of Button)(ListItemEditor, "ButtonOK").PerformClick()
+        Finally
+            ListItemEditor.Close()
+            ListEditor.Close()
+        End Try
+        Assert.Equal({"Renamed", "Again"}, ListEditor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
+        Assert.Equal("Renamed", ListEditor.ScheduleListObjectScheduleListItemList(1).LoopScheduleListItemName)
+
+        ' The same for an item of the Schedule editor.
+        Dim ScheduleEditor As FormSchedule = DefaultForm(Of FormSchedule)()
+        Dim ItemEditor As FormScheduleItem = DefaultForm(Of FormScheduleItem)()
+        Dim Item As New ScheduleItem
+        Item.Name = "Wake"
+        Item.Author = NewAuthor(TestAuthorName)
+        Item.Version = New Version(1, 0, 0, 0)
+        Item.StartTime = Now.AddDays(1)
+        Item.IsEndTimeDerivedFromAfterScheduleItemHasFinishedPlaying = True
+        Item.ItemType = "DreamScript"
+        Item.ItemDreamScript = ModuleManager.ManagerObject.ManagerGetDreamScriptFromListOfDreamScripts(TestScriptName, True)
+        Item.ItemPlayType = "Play Once"
+        Try
+            ScheduleEditor.LoadDetailsToForm(NewSchedule("Night"), True, "")
+            ScheduleEditor.ScheduleObjectScheduleItemList = New List(Of ScheduleItem) From {Item}
+            Dim Items As ListView = Find(Of ListView)(ScheduleEditor, "ListViewListOfScheduleItems")
+            ScheduleEditor.LoadAllScheduleItemsToListView(Items, ScheduleEditor.ScheduleObjectScheduleItemList)
+            Items.Items(0).Selected = True
+            Find(Of Button)(ScheduleEditor, "ButtonEditItem").PerformClick()
+            Find(Of TextBox)(ItemEditor, "TextBoxName").Text = "Renamed"
+            Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Cancel"}), Unexpected)
+                CType(Member(ItemEditor, "ToolStripMenuSaveAs"), ToolStripMenuItem).PerformClick()
+            End Using
+            Find(Of Button)(ItemEditor, "ButtonCancel").PerformClick()
+            Assert.Equal("Wake", Assert.Single(ScheduleEditor.ScheduleObjectScheduleItemList).Name)
+
+            Items.Items(0).Selected = True
+            Find(Of Button)(ScheduleEditor, "ButtonEditItem").PerformClick()
+            ItemEditor = DefaultForm(Of FormScheduleItem)()
+            Find(Of TextBox)(ItemEditor, "TextBoxName").Text = "Renamed"
+            Find(Of Button)(ItemEditor, "ButtonOK").PerformClick()
+        Finally
+            ItemEditor.Close()
+            ScheduleEditor.Close()
+        End Try
+        Assert.Empty(Unexpected)
+        Assert.Equal("Renamed", Assert.Single(ScheduleEditor.ScheduleObjectScheduleItemList).Name)
     End Sub
 
     <Fact>

@@ -84,15 +84,21 @@ Friend Module WindowTestSupport
     ''' </summary>
     Friend Function MainWindow() As FormOpening
         UseWindowContext()
-        Dim ProgramAssembly As Assembly = GetType(FormOpening).Assembly
         StoreTestVoice()
         ModuleManager.StartUp()
-        Dim Forms As Object = ProgramAssembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
-        Dim Window As FormOpening = CType(Forms.GetType().GetProperty("FormOpening", AnyMember).GetValue(Forms), FormOpening)
+        Dim Window As FormOpening = DefaultForm(Of FormOpening)()
         ' Shown and loaded first, as at the program's start (Load opens the sample, where there is one).
         Window.Show()
         RunUntil(Function() Window.Visible, 5)
         Return Window
+    End Function
+
+    ''' <summary>
+    ''' A window's default instance (My.Forms), the one that the program's other windows call.
+    ''' </summary>
+    Friend Function DefaultForm(Of T As Form)() As T
+        Dim Forms As Object = GetType(FormOpening).Assembly.GetType("CanLucidDream.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
+        Return CType(Forms.GetType().GetProperty(GetType(T).Name, AnyMember).GetValue(Forms), T)
     End Function
 
     ''' <summary>
@@ -169,8 +175,14 @@ Friend Module WindowTestSupport
                             Buttons.First(Function(b) b.Text = Answer).PerformClick()
                         End If
                     ElseIf Dialog.GetType().Name = "DialogForm" Then
-                        Dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Answers.Dequeue()
-                        Buttons.First(Function(b) b.Text = "Open").PerformClick()
+                        ' A file name is typed and opened; "Cancel" cancels the dialog.
+                        Dim Answer As String = Answers.Dequeue()
+                        If Answer = "Cancel" Then
+                            Buttons.First(Function(b) b.Text = "Cancel").PerformClick()
+                        Else
+                            Dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Answer
+                            Buttons.First(Function(b) b.Text = "Open").PerformClick()
+                        End If
                     End If
                 Next
             End Sub
