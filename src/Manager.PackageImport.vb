@@ -125,12 +125,12 @@ Partial Public Class Manager
                             If MessageBox.Show("The Author you are opening has the same name as an Author in your current list. If you wish to add this Author to your current list, it will be renamed to '" & UniqueName & "'. Do you wish to continue?", "Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                 Object_.Name = UniqueName
                             Else
-                                ' Declining here skips only this item. The loop goes on, so later
-                                ' items are still added even after the Resource Sounds were taken
-                                ' back.
+                                ' Declining here skips only this item, unless the package's Resource
+                                ' Sounds are taken back: that ends the import.
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 ' Skips the add and the offer to open for this item only.
@@ -141,12 +141,11 @@ Partial Public Class Manager
                         ManagerObject.ManagerAddAuthorToAuthorList(Object_, False, True)
 
                         If MessageBox.Show(Object_.Name & " has been added to your list of Authors. Do you wish to open this Author now?", "Author", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            ' Exit Sub leaves the whole import, not just this item. Every package
-                            ' item after this one is never added, and its Resource Sound file is
-                            ' never copied.
+                            ' A locked item stays added but is not opened; the import goes on with
+                            ' the next package item.
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                Exit Sub
+                                Continue For
                             End If
                             FormAuthor.LoadAuthorObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -167,6 +166,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -180,8 +180,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of Count Techniques. Do you wish to open this Count Technique now?", "Count Technique", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormCountTechnique.LoadObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -197,6 +196,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -208,8 +208,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of DreamScripts. Do you wish to open this DreamScript now?", "DreamScript", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormBasicDreamScript.LoadBasicDreamScriptObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -227,6 +226,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -238,8 +238,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of Schedules. Do you wish to open this Schedule now?", "Schedule", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormSchedule.LoadDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -257,6 +256,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -268,8 +268,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of ScheduleItems. Do you wish to open this ScheduleItem now?", "ScheduleItem", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormScheduleItem.LoadScheduleItemDetailsToForm(Object_.Clone(), True, "FormOpening", False, 0)
                         End If
@@ -285,6 +284,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -296,8 +296,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of ScheduleLists. Do you wish to open this ScheduleList now?", "ScheduleList", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormScheduleList.LoadScheduleListObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -313,6 +312,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -324,8 +324,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of ScheduleList Items. Do you wish to open this ScheduleList Item now?", "ScheduleList Item", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormScheduleListItem.LoadScheduleListItemObjectDetailsToForm(Object_.Clone(), True, False, 0, "")
                         End If
@@ -341,6 +340,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -355,8 +355,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of Sounds. Do you wish to open this Sound now?", "Sound", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormSound.LoadSoundObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
@@ -372,6 +371,7 @@ Partial Public Class Manager
                                 If DoesPackageContainResourceSounds(ListOfPackageItems) = True Then
                                     If MessageBox.Show("Do you wish to remove the Resource Sounds that has been added to the Resource Sound list from this package?", "Remove", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                         CleanUpPackage(ListOfPackageItems)
+                                        Exit Sub
                                     End If
                                 End If
                                 Continue For
@@ -384,8 +384,7 @@ Partial Public Class Manager
                         If MessageBox.Show(Object_.Name & " has been added to your list of Waits. Do you wish to open this Wait now?", "Wait", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             If ManagerObject.IsObjectLocked(Object_, False, ManagerObject.ManagerLockedObjectsCannotBeOpened) = True Then
                                 MessageBox.Show("This object is locked and cannot be opened", "Locked", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                ' Leaves the whole import, as with Authors.
-                                Exit Sub
+                                Continue For
                             End If
                             FormWait.LoadWaitObjectDetailsToForm(Object_.Clone(), True, "")
                         End If
