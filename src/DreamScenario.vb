@@ -33,7 +33,7 @@ Imports System.IO
     ''' <summary>
     ''' Also created up front, so ListOfDreamScenarioItems is not Nothing on a new scenario.
     ''' </summary>
-    Private _ListOfDreamScenarioItems As New DreamScenarioItem
+    Private _ListOfDreamScenarioItems As New List(Of DreamScenarioItem)
 
 
 #End Region
@@ -129,11 +129,11 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property ListOfDreamScenarioItems() As DreamScenarioItem
+    Public Property ListOfDreamScenarioItems() As List(Of DreamScenarioItem)
         Get
             Return _ListOfDreamScenarioItems
         End Get
-        Set(ByVal value As DreamScenarioItem)
+        Set(ByVal value As List(Of DreamScenarioItem))
             _ListOfDreamScenarioItems = value
         End Set
     End Property
