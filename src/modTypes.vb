@@ -156,8 +156,8 @@ Public Class [Loop]
 End Class
 
 Public Class ApplicationVersion
-    Private _VersionFileLocationOne As String = "http://www.update-site.example/AppVersions/"
-    Private _VersionFileLocationTwo As String = "http://www.update-mirror.example/versions/"
+    Private _VersionFileLocationOne As String = "https://www.update-site.example/AppVersions/"
+    Private _VersionFileLocationTwo As String = "https://www.update-mirror.example/versions/"
     Private _VersionFileName As String = "Version.txt"
     Private _VersionInformationFileName As String = "VersionInformation.txt"
     Private _CurrentOnlineVersion As Version

@@ -1,12 +1,14 @@
 Imports System.Net
+Imports System.Net.Security
 Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>
 ''' About > About: formAbout shows the program's assembly information and its registration state.
 ''' About > Check for New Version: ApplicationVersion.IsNewVersion reads the version file from the
-''' update site, which the UpdateSite stand-in serves as the program's HTTP proxy. Only the paths with
-''' DisplayMessage False, which show no message box.
+''' update site over HTTPS, which the UpdateSite stand-in serves as the program's HTTP proxy (CONNECT,
+''' then TLS under its own certificate, trusted here alone). Only the paths with DisplayMessage False,
+''' which show no message box.
 ''' </summary>
 <WindowThread>
 Public Class VersionAndAboutTests
@@ -39,6 +41,7 @@ Public Class VersionAndAboutTests
         Try
             File.WriteAllText(Path.Combine(Site, ProductName & "Version.txt"), ProductVersion.ToString)
             Assert.False(ModuleManager.ApplicationVersionObject.IsNewVersion(ProductName, ProductVersion.ToString, False))
+            Assert.Contains("CONNECT www.update-site.example:443 ", _Site.StandardOutput.ReadLine())
 
             File.WriteAllText(Path.Combine(Site, ProductName & "Version.txt"), New Version(ProductVersion.Major + 1, 0, 0, 0).ToString)
             Assert.True(ModuleManager.ApplicationVersionObject.IsNewVersion(ProductName, ProductVersion.ToString, False))
@@ -77,10 +80,12 @@ Public Class VersionAndAboutTests
 
     Private _Site As Process
     Private _SavedProxy As IWebProxy = WebRequest.DefaultWebProxy
+    Private _SavedValidation As RemoteCertificateValidationCallback
 
     ''' <summary>
     ''' Starts UpdateSite.exe on a free loopback port with an empty temp folder, makes it the proxy
-    ''' that WebClient uses, and returns the folder.
+    ''' that WebClient uses, trusts its certificate (by thumbprint; any other only as the platform
+    ''' decides), and returns the folder.
     ''' </summary>
     Private Function StartUpdateSite() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -91,12 +96,18 @@ Public Class VersionAndAboutTests
         StartInfo.RedirectStandardOutput = True
         _Site = Process.Start(StartInfo)
         Assert.StartsWith("UpdateSite stand-in", _Site.StandardOutput.ReadLine())
+        Dim Thumbprint As String = _Site.StandardOutput.ReadLine().Split(" "c).Last()
+        _SavedValidation = ServicePointManager.ServerCertificateValidationCallback
+        ServicePointManager.ServerCertificateValidationCallback =
+            Function(Sender, Certificate, Chain, Errors) Errors = SslPolicyErrors.None OrElse
+                (Certificate IsNot Nothing AndAlso Certificate.GetCertHashString() = Thumbprint)
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & Port)
         Return Folder
     End Function
 
     Private Sub StopUpdateSite()
         WebRequest.DefaultWebProxy = _SavedProxy
+        ServicePointManager.ServerCertificateValidationCallback = _SavedValidation
         If _Site IsNot Nothing AndAlso Not _Site.HasExited Then _Site.Kill()
         _Site = Nothing
     End Sub

@@ -2,21 +2,32 @@
 ' ApplicationVersion, src/modTypes.vb), which cannot be reached. It is a minimal HTTP server meant
 ' to be used as the program's HTTP proxy (http_proxy=http://127.0.0.1:PORT), so the addresses in
 ' the program stay unchanged. It serves files from a folder of its own.
+' The addresses are https: the program then sends  CONNECT HOST:443  to the proxy. The stand-in
+' answers 200 Connection established, runs TLS as the server on that connection under a
+' self-signed certificate of its own (made at start, for both update host names), and serves the
+' request inside the tunnel like any other, HOST taken from the CONNECT line.
 '
 ' Usage:  mono UpdateSite.exe PORT FOLDER
+' Its second output line names its certificate (TEMP/UpdateSite-PORT.pem, made with openssl) and
+' its thumbprint; a client must trust exactly that certificate.
 '
 ' Mapping of a request URL  http://HOST/PATH  (or a relative /PATH, HOST then taken from Host:):
 '   1. FOLDER/HOST/PATH         e.g. FOLDER/www.update-site.example/AppVersions/CanLucidDreamVersion.txt
 '   2. else FOLDER/<last segment of PATH>   e.g. FOLDER/CanLucidDreamVersion.txt (serves both addresses)
 '   3. else 404.
-' Only GET and HEAD; every answer is HTTP/1.1 with Content-Length and Connection: close.
+' Only GET and HEAD, plain or inside a CONNECT tunnel; every answer is HTTP/1.1 with Content-Length
+' and Connection: close.
 ' Requests are handled one after another until the process is killed.
 Imports System.IO
 Imports System.Net
+Imports System.Net.Security
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 
 Module UpdateSite
+
+    Private Certificate As X509Certificate2
 
     Function Main(args As String()) As Integer
         Dim port As Integer
@@ -27,7 +38,10 @@ Module UpdateSite
         Dim root As String = Path.GetFullPath(args(1)).TrimEnd(Path.DirectorySeparatorChar)
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
+        Dim certificateFiles As String = Path.Combine(Path.GetTempPath(), "UpdateSite-" & port)
+        Certificate = MakeCertificate(certificateFiles)
         Console.WriteLine("UpdateSite stand-in: http://127.0.0.1:" & port & "/ serving " & root)
+        Console.WriteLine("certificate: " & certificateFiles & ".pem thumbprint " & Certificate.Thumbprint)
         Do
             Using client As TcpClient = listener.AcceptTcpClient()
                 Try
@@ -40,11 +54,34 @@ Module UpdateSite
         Loop
     End Function
 
-    Private Sub Serve(stream As NetworkStream, root As String)
+    ' A self-signed certificate for both update host names, with its private key, made by openssl
+    ' (Mono's CertificateRequest throws PlatformNotSupportedException). Public part: FILES.pem.
+    Private Function MakeCertificate(files As String) As X509Certificate2
+        OpenSsl("req -x509 -newkey rsa:2048 -nodes -days 365 -keyout """ & files & ".key"" -out """ & files & ".pem"" -subj /CN=www.update-site.example" &
+                " -addext subjectAltName=DNS:www.update-site.example,DNS:www.update-mirror.example")
+        ' Mono reads a PKCS#12 file only with the older 3DES/SHA1 protection.
+        OpenSsl("pkcs12 -export -inkey """ & files & ".key"" -in """ & files & ".pem"" -out """ & files & ".pfx"" -passout pass:" &
+                " -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1")
+        Dim made As New X509Certificate2(files & ".pfx", "")
+        System.IO.File.Delete(files & ".key")
+        System.IO.File.Delete(files & ".pfx")
+        Return made
+    End Function
+
+    Private Sub OpenSsl(arguments As String)
+        Dim startInfo As New ProcessStartInfo("openssl", arguments) With {.UseShellExecute = False, .RedirectStandardError = True}
+        Using run As Process = Process.Start(startInfo)
+            Dim errors As String = run.StandardError.ReadToEnd()
+            run.WaitForExit()
+            If run.ExitCode <> 0 Then Throw New Exception("openssl " & arguments & ": " & errors)
+        End Using
+    End Sub
+
+    ' host: the tunnel's host, for a request inside a CONNECT tunnel.
+    Private Sub Serve(stream As Stream, root As String, Optional host As String = "")
         Dim reader As New StreamReader(stream, Encoding.ASCII)
         Dim requestLine As String = reader.ReadLine()
         If requestLine Is Nothing Then Return
-        Dim host As String = ""
         Dim header As String = reader.ReadLine()
         Do While Not String.IsNullOrEmpty(header)
             If header.StartsWith("Host:", StringComparison.OrdinalIgnoreCase) Then host = header.Substring(5).Trim()
@@ -57,7 +94,17 @@ Module UpdateSite
         Dim status As String
         Dim body As Byte() = {}
 
-        If method <> "GET" AndAlso method <> "HEAD" Then
+        If method = "CONNECT" Then
+            Dim established As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
+            stream.Write(established, 0, established.Length)
+            stream.Flush()
+            Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") & " " & requestLine & " -> 200 Connection established")
+            Using tls As New SslStream(stream, True)
+                tls.AuthenticateAsServer(Certificate)
+                Serve(tls, root, target)
+            End Using
+            Return
+        ElseIf method <> "GET" AndAlso method <> "HEAD" Then
             status = "405 Method Not Allowed"
         Else
             Dim urlPath As String = target
