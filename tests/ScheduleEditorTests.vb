@@ -342,30 +342,18 @@ Public Class ScheduleEditorTests
         StartWithAnAuthor()
         Dim Unexpected As New List(Of String)
         Dim ListEditor As FormScheduleList = DefaultForm(Of FormScheduleList)()
-        Dim ListItemEditor As FormScheduleListItem = DefaultForm(Of FormScheduleListItem)()
         Try
             ListEditor.Show()
             ListEditor.ScheduleListObjectScheduleListItemList = New List(Of ScheduleListItem) From {NewListItem("Target", "Wait", ""), NewListItem("Again", "Loop", "Target")}
             Dim Items As ListView = Find(Of ListView)(ListEditor, "ListViewListOfScheduleListItems")
             ListEditor.LoadAllScheduleListItemsToListView(Items, ListEditor.ScheduleListObjectScheduleListItemList)
-            Items.Items(0).Selected = True
-            Find(Of Button)(ListEditor, "ButtonEditItem").PerformClick()
-            Find(Of TextBox)(ListItemEditor, "TextBoxScheduleListItemName").Text = "Renamed"
-            Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Cancel"}), Unexpected)
-                CType(Member(ListItemEditor, "ToolStripMenuSaveAs"), ToolStripMenuItem).PerformClick()
-            End Using
-            Find(Of Button)(ListItemEditor, "ButtonCancel").PerformClick()
+            RenameFirstItem(Of FormScheduleListItem)(ListEditor, Items, "TextBoxScheduleListItemName", False, Unexpected)
             Assert.Equal({"Target", "Again"}, ListEditor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
             Assert.Equal("Target", ListEditor.ScheduleListObjectScheduleListItemList(1).LoopScheduleListItemName)
 
             ' OK puts the renamed item in its place, and the Loop follows it.
-            Items.Items(0).Selected = True
-            Find(Of Button)(ListEditor, "ButtonEditItem").PerformClick()
-            ListItemEditor = DefaultForm(Of FormScheduleListItem)()
-            Find(Of TextBox)(ListItemEditor, "TextBoxScheduleListItemName").Text = "Renamed"
-            Find(Of Button)(ListItemEditor, "ButtonOK").PerformClick()
+            RenameFirstItem(Of FormScheduleListItem)(ListEditor, Items, "TextBoxScheduleListItemName", True, Unexpected)
         Finally
-            ListItemEditor.Close()
             ListEditor.Close()
         End Try
         Assert.Equal({"Renamed", "Again"}, ListEditor.ScheduleListObjectScheduleListItemList.Select(Function(i) i.Name).ToArray)
@@ -373,7 +361,6 @@ Public Class ScheduleEditorTests
 
         ' The same for an item of the Schedule editor.
         Dim ScheduleEditor As FormSchedule = DefaultForm(Of FormSchedule)()
-        Dim ItemEditor As FormScheduleItem = DefaultForm(Of FormScheduleItem)()
         Dim Item As New ScheduleItem
         Item.Name = "Wake"
         Item.Author = NewAuthor(TestAuthorName)
@@ -388,26 +375,39 @@ Public Class ScheduleEditorTests
             ScheduleEditor.ScheduleObjectScheduleItemList = New List(Of ScheduleItem) From {Item}
             Dim Items As ListView = Find(Of ListView)(ScheduleEditor, "ListViewListOfScheduleItems")
             ScheduleEditor.LoadAllScheduleItemsToListView(Items, ScheduleEditor.ScheduleObjectScheduleItemList)
-            Items.Items(0).Selected = True
-            Find(Of Button)(ScheduleEditor, "ButtonEditItem").PerformClick()
-            Find(Of TextBox)(ItemEditor, "TextBoxName").Text = "Renamed"
-            Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Cancel"}), Unexpected)
-                CType(Member(ItemEditor, "ToolStripMenuSaveAs"), ToolStripMenuItem).PerformClick()
-            End Using
-            Find(Of Button)(ItemEditor, "ButtonCancel").PerformClick()
+            RenameFirstItem(Of FormScheduleItem)(ScheduleEditor, Items, "TextBoxName", False, Unexpected)
             Assert.Equal("Wake", Assert.Single(ScheduleEditor.ScheduleObjectScheduleItemList).Name)
 
-            Items.Items(0).Selected = True
-            Find(Of Button)(ScheduleEditor, "ButtonEditItem").PerformClick()
-            ItemEditor = DefaultForm(Of FormScheduleItem)()
-            Find(Of TextBox)(ItemEditor, "TextBoxName").Text = "Renamed"
-            Find(Of Button)(ItemEditor, "ButtonOK").PerformClick()
+            RenameFirstItem(Of FormScheduleItem)(ScheduleEditor, Items, "TextBoxName", True, Unexpected)
         Finally
-            ItemEditor.Close()
             ScheduleEditor.Close()
         End Try
         Assert.Empty(Unexpected)
         Assert.Equal("Renamed", Assert.Single(ScheduleEditor.ScheduleObjectScheduleItemList).Name)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the first item of an open editor's list with Edit Item and renames it "Renamed" in its item
+    ''' editor (the program's default instance). Then OK, or else Save As with the file dialog cancelled and
+    ''' the item editor cancelled.
+    ''' </summary>
+    Private Shared Sub RenameFirstItem(Of T As Form)(ByVal Owner As Form, ByVal Items As ListView, ByVal NameBox As String, ByVal PressOK As Boolean, ByVal Unexpected As List(Of String))
+        Items.Items(0).Selected = True
+        Find(Of Button)(Owner, "ButtonEditItem").PerformClick()
+        Dim ItemEditor As T = DefaultForm(Of T)()
+        Try
+            Find(Of TextBox)(ItemEditor, NameBox).Text = "Renamed"
+            If PressOK Then
+                Find(Of Button)(ItemEditor, "ButtonOK").PerformClick()
+            Else
+                Using Answerer As Timer = AnswerDialogs(New Queue(Of String)({"Cancel"}), Unexpected)
+                    CType(Member(ItemEditor, "ToolStripMenuSaveAs"), ToolStripMenuItem).PerformClick()
+                End Using
+                Find(Of Button)(ItemEditor, "ButtonCancel").PerformClick()
+            End If
+        Finally
+            ItemEditor.Close()
+        End Try
     End Sub
 
     <Fact>
